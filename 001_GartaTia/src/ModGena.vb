@@ -88,7 +88,7 @@ Module ModGena
             Select Case ainfo
                 Case "standard"
                     formstyle = AppNames.standard
-                    fmMain = New frmMain
+                    fmMain = New frmMainC
                     fmMain.ShowDialog()
                 Case "westmedicine"
                     dsSource = New DataSet

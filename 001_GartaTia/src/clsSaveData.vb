@@ -59,7 +59,7 @@ Public Class clsSaveData
             cfsv.CookieContainer = cj
         End If
         Dim rtn As Boolean
-        rtn = cfsv.SetRange(Cipher(curUserID, "YOUR_CIPHER_KEY"), ds)
+        rtn = cfsv.SetRange(Cipher(curUserID, "lijfe"), ds)
         RaiseEvent finished(rtn)
         Exit Sub
 Errhandle:

@@ -231,9 +231,9 @@ Public Class frmBrowBingl
                 Dim tmp As oblavik.PatientInfo()
                 Select Case ModGena.formstyle
                     Case AppNames.standard
-                        tmp = ModGena.cfsv.QueryPatients(ModGena.Cipher(ModGena.curUserID, "YOUR_CIPHER_KEY"), Me.txtBinglName.Text, Me.txtBinglDate.Value.ToString("yyyy-MM-dd"), Me.datend.Value.ToString("yyyy-MM-dd"))
+                        tmp = ModGena.cfsv.QueryPatients(ModGena.Cipher(ModGena.curUserID, "lijfe"), Me.txtBinglName.Text, Me.txtBinglDate.Value.ToString("yyyy-MM-dd"), Me.datend.Value.ToString("yyyy-MM-dd"))
                     Case AppNames.westmedicine
-                        tmp = ModGena.cfsv.QueryPatientsV2(ModGena.Cipher(ModGena.curUserID, "YOUR_CIPHER_KEY"), Me.txtBinglName.Text, Me.txtBinglDate.Value.ToString("yyyy-MM-dd"), Me.datend.Value.ToString("yyyy-MM-dd"), 1)
+                        tmp = ModGena.cfsv.QueryPatientsV2(ModGena.Cipher(ModGena.curUserID, "lijfe"), Me.txtBinglName.Text, Me.txtBinglDate.Value.ToString("yyyy-MM-dd"), Me.datend.Value.ToString("yyyy-MM-dd"), 1)
                 End Select
 
                 If Not (tmp Is Nothing) Then

@@ -34,7 +34,7 @@ Public Class frmMuch
         If curUserID <> "" Then
             '供应商时的余额 
             xmlret = cfsv.GetMyBalance(Cipher(CStr(curUserID), "lijfe"))
-            If Left(xmlret, 5) <> "Error" Then
+            If Strings.Left(xmlret, 5) <> "Error" Then
                 ' CInt rounds a fractional balance to a whole number.
                 Me.lableft.Text = CStr(CInt(xmlret))
             Else

@@ -117,7 +117,7 @@ Public Class frmSelInfo
         End If
 
         With mPatient
-            .UserId = Cipher(curUserID, "CIPHER_KEY_PLACEHOLDER")
+            .UserId = Cipher(curUserID, "lijfe")
             .BinglCode = Me.txtBinglID.Text
             .FullName = txtName.Text
             .Gender = combSex.Text
@@ -150,6 +150,38 @@ Public Class frmSelInfo
         Return True
 
     End Function
+
+    ''' <summary>
+    ''' 生成报告: saves the case, hands the stored patient to cfdata and fetches the report on thrd
+    ''' while the wait panel counts the seconds.
+    ''' </summary>
+    Private Sub cmdSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not SaveBingl() Then Exit Sub
+        Dim db As New BinglDataAdapter(BinglId)
+        Dim pi As oblavik.PatientInfo = db.GetPatient()
+        db.Close()
+        pi.UserId = mPatient.UserId
+        pi.DrName = mPatient.DrName
+        pi.PWJJ = mPatient.PWJJ
+        pi.level1 = mPatient.level1
+        pi.level2 = mPatient.level2
+        pi.jjz = mPatient.jjz
+        pi.filter = mPatient.filter
+        cfdata.patient = pi
+        cfdata.BinglId = BinglId
+        If formstyle = AppNames.westmedicine Then cfdata.range = fmRestrict.ComputeRange
+        guseTime = 0
+        bstartime = False
+        Me.Label10.Text = "【示例数据中心】 正在处理中......"
+        Me.labtime1.Text = ""
+        Me.Panel1.Visible = True
+        Me.Panel1.BringToFront()
+        Me.cmdSubmit.Enabled = False
+        Me.Timer1.Enabled = True
+        thrd = New Threading.Thread(AddressOf cfdata.GetAllofDataFromServer)
+        thrd.IsBackground = True
+        thrd.Start()
+    End Sub
 
     Private Sub combSex_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combSex.SelectedIndexChanged
         If combSex.Text <> "" Then

@@ -206,7 +206,7 @@ Public Class frmselzs
 
         If strResult <> "" Then
 
-                   strResult = Left(strResult, strResult.Length - 1)
+                   strResult = Strings.Left(strResult, strResult.Length - 1)
 
             End If
         Return strResult

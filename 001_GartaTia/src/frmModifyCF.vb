@@ -1,4 +1,4 @@
-Public Class frmIntro
+Public Class frmModifyCF
 
     Private m_binglid As String
     Private myadp As BinglDataAdapter
@@ -26,6 +26,10 @@ Public Class frmIntro
     End Sub
 
     Private Sub BtnOk_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
+        ' A changed prescription is saved as a new record, whose id the report then reopens.
+        If txtChufang.Text <> myadp.GetChufang Then
+            m_binglid = myadp.ModifyChufang(txtChufang.Text)
+        End If
         Close()
 
     End Sub

@@ -1,4 +1,4 @@
-Partial Class frmIntro
+Partial Class frmModifyCF
     Inherits FormTemplate
 
 #Region " Windows 窗体设计器生成的代码 "
@@ -40,16 +40,16 @@ Partial Class frmIntro
         Me.BtnOk.Location = New System.Drawing.Point(296, 336)
         Me.BtnOk.Name = "BtnOk"
         Me.BtnOk.TabIndex = 15
-        Me.BtnOk.Text = "Button1"
+        Me.BtnOk.Text = "确定"
         '
-        'frmIntro
+        'frmModifyCF
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
         Me.ClientSize = New System.Drawing.Size(712, 456)
         Me.Controls.Add(Me.BtnOk)
         Me.Controls.Add(Me.txtChufang)
-        Me.Name = "frmIntro"
-        Me.Text = "西药说明书"
+        Me.Name = "frmModifyCF"
+        Me.Text = "修改处方"
         Me.Controls.SetChildIndex(Me.txtChufang, 0)
         Me.Controls.SetChildIndex(Me.BtnOk, 0)
         Me.ResumeLayout(False)

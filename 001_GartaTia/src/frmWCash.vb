@@ -1,0 +1,5 @@
+' PLACEHOLDER: replaced by the western pricing window.
+Public Class frmWCash
+    Inherits FormTemplate
+    Public chufang As String
+End Class

@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Starts GartaTia in a style (standard, westmedicine or chinesemedicine) with the stand-ins it
+# needs; "liveupdate" as the style starts liveupdate3 instead. Run ./test.sh (or a build) first.
+set -euo pipefail
+cd "$(dirname "$0")"
+style=${1:-standard}
+export MONO_IOMAP=all LANG=zh_CN.UTF-8
+app=GartaTia.exe
+if [ "$style" = liveupdate ]; then
+  app=liveupdate3.exe
+else
+  sed -i "s#key=\"FormStyleName\" value=\"[^\"]*\"#key=\"FormStyleName\" value=\"$style\"#" bin/GartaTia.exe.config
+fi
+cd bin
+if [ -n "${DISPLAY:-}" ]; then mono "$app"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono "$app"; fi
