@@ -11,7 +11,7 @@ cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe* b
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.runner.*.dll bin/
 cd bin
 set +e
-xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe $(ls *.Tests.dll) -noappdomain -parallel none -xml test-results.xml
+timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe $(ls *.Tests.dll) -noappdomain -parallel none -xml test-results.xml
 rc=$?
 set -e
 python3 - <<'PY'
