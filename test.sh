@@ -10,6 +10,7 @@ done
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe* bin/
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.runner.*.dll bin/
 cd bin
+rm -f test-results.xml
 set +e
 timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe $(ls *.Tests.dll) -noappdomain -parallel none -xml test-results.xml
 rc=$?
