@@ -4,6 +4,29 @@ Imports GartaTia
 ''' Shared set-up for the tests: the style, a fresh database, and answering modal dialogs.
 ''' </summary>
 Public Module TestEnv
+    Private pristineDb As String
+
+    ''' <summary>
+    ''' Puts the program in a style as ModGena.Main does (formstyle, AppResPath in the program
+    ''' folder) and points cn, open, at a fresh bingl.db made from the shipped db\bingl.sql.
+    ''' </summary>
+    Friend Sub UseStyle(ByVal style As AppNames)
+        formstyle = style
+        AppResPath = Application.StartupPath & "\" & style.ToString()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests." & Process.GetCurrentProcess().Id.ToString())
+        If pristineDb Is Nothing Then
+            Directory.CreateDirectory(dir)
+            pristineDb = Path.Combine(dir, "pristine.db")
+            Dim sql As String = Path.Combine(Application.StartupPath, "..", "001_GartaTia", "src", "db", "bingl.sql")
+            Process.Start(New ProcessStartInfo("sh", "-c 'sqlite3 """ & pristineDb & """ < """ & sql & """'") With {.UseShellExecute = False}).WaitForExit()
+        End If
+        If cn IsNot Nothing Then cn.Close()
+        File.Copy(pristineDb, Path.Combine(dir, "bingl.db"), True)
+        ' The connection type is named through cn's field, as both System.Data and GartaTia hold one.
+        cn = Activator.CreateInstance(GetType(ModGena).GetField("cn").FieldType, "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path.Combine(dir, "bingl.db"))
+        cn.Open()
+    End Sub
+
     ''' <summary>
     ''' Runs answer on the first visible open form of type T while the code under test waits in a
     ''' modal loop (ShowDialog), then stops looking. Returns the timer so a test can stop it.
