@@ -21,4 +21,82 @@ Public Class DataTests
         Assert.Equal("青霉素", p.filter)
         Assert.Equal(CStr(BinglStatus.BinglUnfinished), New BinglDataAdapter(id).GetStatus())
     End Sub
+
+    ''' <summary>Saves the symptoms of a new case as frmselzs does and returns the case id.</summary>
+    Private Shared Function SaveSymptoms() As String
+        Dim id As String = New BinglDataAdapter().SaveBaseInfo(NewPatient())
+        Dim list As New CaseItemList With {.binglId = id}
+        list.Add("乏力").txtMonth.Text = "2"
+        list.Add("咳嗽").txtYear.Text = "1"
+        list.Add("胸痛")
+        list.Add("腹痛").txtMonth.Text = "3"
+        Dim serious As CaseItem = list.Add("发热")
+        serious.chkSerious.Checked = True
+        serious.txtTd1.Text = "午后"
+        serious.txtTd2.Text = "恶寒,口渴"
+        list.SaveToDB()
+        Dim dop As New DataOprate(id)
+        dop.SplitZs(dop.UpdateLevel())
+        dop.Save(dop.mzs, dop.nzs)
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub SymptomsAreOrderedSeriousEmergencyKeyOtherAndResaved()
+        UseStyle(AppNames.standard)
+        Dim id As String = SaveSymptoms()
+        Assert.Equal("发热,恶寒,,胸痛,咳嗽,腹痛,乏力,口渴,午后", New DataOprate(id).UpdateLevel())
+        Dim p As oblavik.PatientInfo = New BinglDataAdapter(id).GetPatient()
+        Assert.Equal("发热,恶寒,胸痛", p.body_mainzs)
+        Assert.Equal("咳嗽,腹痛,乏力,口渴,午后", p.body_nextzs)
+        Assert.Equal(5, p.zss.Length)
+
+        Dim list As New CaseItemList With {.binglId = id}
+        list.DataBind()
+        Assert.Equal(5, list.length)
+        Assert.True(list("发热").chkSerious.Checked)
+        Assert.Equal("恶寒,口渴", list("发热").txtTd2.Text)
+        Assert.Equal("1", list("咳嗽").txtYear.Text)
+        list.Remove("乏力")
+        list("咳嗽").txtYear.Text = "2"
+        list.SaveToDB()
+        Dim again As New CaseItemList With {.binglId = id}
+        again.DataBind()
+        Assert.Equal(4, again.length)
+        Assert.Null(again("乏力"))
+        Assert.Equal("2", again("咳嗽").txtYear.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CopyModifyAndDeleteACase()
+        UseStyle(AppNames.standard)
+        Dim id As String = SaveSymptoms()
+        Dim copy As String = New BinglDataAdapter(id).CopyBingl()
+        Assert.NotEqual(id, copy)
+        Assert.Equal("张三", New BinglDataAdapter(copy).GetPatient().FullName)
+        Assert.Equal(5, New BinglDataAdapter(copy).GetPatient().zss.Length)
+        Assert.Equal(CStr(BinglStatus.BinglUnfinished), New BinglDataAdapter(copy).GetStatus())
+
+        Dim modified As String = New BinglDataAdapter(id).ModifyChufang("麻黄 9g")
+        Assert.NotEqual(id, modified)
+        Assert.Equal("麻黄 9g", New BinglDataAdapter(modified).GetChufang())
+        Assert.Equal(CStr(BinglStatus.BinglModified), New BinglDataAdapter(modified).GetStatus())
+        Assert.Equal(5, New BinglDataAdapter(modified).GetPatient().zss.Length)
+
+        Assert.True(New BinglDataAdapter(copy).DelBingl())
+        Dim gone As New CaseItemList With {.binglId = copy}
+        gone.DataBind()
+        Assert.Equal(0, gone.length)
+        Assert.Throws(Of IndexOutOfRangeException)(Sub() Call New BinglDataAdapter(copy).GetPatient())
+        Assert.Equal(5, New BinglDataAdapter(id).GetPatient().zss.Length)
+    End Sub
+
+    <Fact>
+    Public Sub CaseSummaryListsSeriousFirstThenByLevelElseTheComplaints()
+        UseStyle(AppNames.standard)
+        Dim id As String = SaveSymptoms()
+        Assert.Equal("(1)发热，恶寒,口渴，午后；(2)胸痛；(3)腹痛，病程3月；(4)咳嗽，病程1年；(5)乏力，病程2月；", GetBinglSummary(id))
+        Dim bare As String = New BinglDataAdapter().SaveBaseInfo(NewPatient())
+        Assert.Equal("发热,胸痛,咳嗽", GetBinglSummary(bare))
+    End Sub
 End Class
