@@ -424,7 +424,7 @@ L0:
         xyds.Tables.Add(xyds1)
         xydatapter.Fill(xyds1)
         If xyds Is Nothing Then Exit Sub
-        srcfilename = "xyDetail.xml"
+        srcfilename = Application.StartupPath & "\xyDetail.xml"
 
         wrr = File.CreateText(srcfilename)
 

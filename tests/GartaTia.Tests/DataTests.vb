@@ -99,4 +99,84 @@ Public Class DataTests
         Dim bare As String = New BinglDataAdapter().SaveBaseInfo(NewPatient())
         Assert.Equal("发热,胸痛,咳嗽", GetBinglSummary(bare))
     End Sub
+
+    Private Shared Sub Raise(ByVal c As Control, ByVal name As String)
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers the dialog that opens with OK, then closes the next window to show (the message).</summary>
+    Private Shared Sub AnswerOkThenCloseMessage()
+        WhenDialog(Of Form)(Sub(f)
+                                f.DialogResult = DialogResult.OK
+                                CloseNextBut(f)
+                            End Sub)
+    End Sub
+
+    Private Shared Sub CloseNextBut(ByVal f As Form)
+        WhenDialog(Of Form)(Sub(m) If m Is f Then CloseNextBut(f) Else m.Close())
+    End Sub
+
+    <Fact>
+    Public Sub DiseaseLookupWritesTheMatchesBesideTheProgram()
+        Dim keep As Object = cn
+        Dim fm As New frmMainC
+        cn.Close()
+        cn = keep
+        Dim xml As String = Path.Combine(Application.StartupPath, "xyDetail.xml")
+        File.Delete(xml)
+        Dim cwd As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetTempPath()
+        Try
+            WhenDialog(Of Form)(Sub(f)
+                                    f.Controls.OfType(Of TextBox)().First().Text = "支气管,高血压"
+                                    DirectCast(f.AcceptButton, Button).PerformClick()
+                                End Sub)
+            Try
+                Raise(fm.PicXymemo, "OnClick")
+            Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
+                ' Showing the written file is left to the shell's open (Process.Start), not tested here.
+            End Try
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+        Dim doc As XDocument = XDocument.Load(xml)
+        Assert.Equal({"急性支气管炎", "原发性高血压"}, doc.Descendants("疾病名称").Select(Function(e) e.Value).ToArray())
+        Assert.Contains("限盐", doc.Descendants("治疗方案").Last().Value)
+        fm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub BackupAndRestoreTheCaseDatabase()
+        UseStyle(AppNames.standard)
+        Dim work As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests.backup." & Guid.NewGuid().ToString("N"))
+        AppResPath = Path.Combine(work, "standard")
+        Directory.CreateDirectory(AppResPath)
+        File.WriteAllText(Path.Combine(AppResPath, "price.xml"), "<price/>")
+        Dim live As String = Path.Combine(Application.StartupPath, "bingl.db")
+        Dim kept() As Byte = File.ReadAllBytes(live)
+        Try
+            Dim fm As New frmRecover
+            fm.FolderBrowserDialog1.SelectedPath = work
+            AnswerOkThenCloseMessage()
+            Raise(fm.Button1, "OnClick")
+            Dim backup As String = Path.Combine(work, "华康数据备份")
+            Assert.Equal(kept, File.ReadAllBytes(Path.Combine(backup, "bingl.db")))
+            Assert.Equal("<price/>", File.ReadAllText(Path.Combine(backup, "price.xml")))
+
+            ' A backup holding a saved case comes back over the program's database.
+            Call New BinglDataAdapter().SaveBaseInfo(NewPatient())
+            cn.Close()
+            File.Copy(cn.DataSource, Path.Combine(backup, "bingl.db"), True)
+            File.Delete(Path.Combine(AppResPath, "price.xml"))
+            fm = New frmRecover
+            fm.FolderBrowserDialog1.SelectedPath = work
+            AnswerOkThenCloseMessage()
+            Raise(fm.Button2, "OnClick")
+            Assert.Equal(File.ReadAllBytes(cn.DataSource), File.ReadAllBytes(live))
+            Assert.True(File.Exists(Path.Combine(AppResPath, "price.xml")))
+        Finally
+            File.WriteAllBytes(live, kept)
+            Directory.Delete(work, True)
+        End Try
+    End Sub
 End Class
