@@ -179,4 +179,36 @@ Public Class DataTests
             Directory.Delete(work, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub CaseLibrarySearchesByDatesAndNameAndFiltersByStatus()
+        UseStyle(AppNames.westmedicine)
+        Dim p As oblavik.PatientInfo = NewPatient()
+        Call New BinglDataAdapter().SaveBaseInfo(p)
+        UseStyle(AppNames.standard)
+        p = NewPatient()
+        Dim done As String = New BinglDataAdapter().SaveBaseInfo(p)
+        Call New BinglDataAdapter(done).SaveServiceInfo(p)
+        p.FullName = "李四"
+        p.JZDate = #2024-03-05 18:00:00#
+        Call New BinglDataAdapter().SaveBaseInfo(p)
+        p.JZDate = #2024-03-06#
+        Call New BinglDataAdapter().SaveBaseInfo(p)
+
+        Dim fm As New frmBrowBingl
+        fm.txtBinglDate.Value = #2024-03-01 12:00:00#
+        fm.datend.Value = #2024-03-05#
+        Raise(fm.BtnSearch, "OnClick")
+        Dim names = Function() fm.lvBingl.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(3).Text & i.SubItems(5).Text).ToArray()
+        Assert.Equal({"李四2", "张三0"}, names())
+        fm.RadioButton1.Checked = True
+        Assert.Equal({"李四2"}, names())
+        fm.RadioButton3.Checked = True
+        Assert.Equal({"张三0"}, names())
+        Assert.Equal(done, fm.lvBingl.Items(0).Tag.ToString())
+        fm.txtBinglName.Text = "李四"
+        Raise(fm.BtnSearch, "OnClick")
+        Assert.Equal({"李四2"}, names())
+        fm.Dispose()
+    End Sub
 End Class
