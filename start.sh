@@ -10,6 +10,11 @@ if [ "$style" = liveupdate ]; then
   app=liveupdate3.exe
 else
   sed -i "s#key=\"FormStyleName\" value=\"[^\"]*\"#key=\"FormStyleName\" value=\"$style\"#" bin/GartaTia.exe.config
+  # the prescription service stand-in, on loopback, keeping its state in bin/ChufangServer.data
+  port=${CHUFANG_PORT:-8081}
+  [ -d bin/ChufangServer.data ] || cp -r stubs/ChufangServer/data bin/ChufangServer.data
+  (cd bin && exec mono ChufangServer.exe 127.0.0.1 "$port" ChufangServer.data $$) &
+  sed -i "s#key=\"GartaTia.oblavik.ChufangService\" value=\"[^\"]*\"#key=\"GartaTia.oblavik.ChufangService\" value=\"http://127.0.0.1:$port/cifangservice/cifangservice.asmx\"#" bin/GartaTia.exe.config
 fi
 cd bin
 if [ -n "${DISPLAY:-}" ]; then mono "$app"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono "$app"; fi

@@ -22,4 +22,33 @@ Public Module TestEnv
         tm.Start()
         Return tm
     End Function
+
+    Private svcUrl As String
+    Private svcData As String
+    ''' <summary>
+    ''' Starts the prescription service stand-in (bin/ChufangServer.exe) once per run, on a free
+    ''' loopback port with a fresh copy of stubs/ChufangServer/data, and points cfsv at it. Returns
+    ''' the folder of that copy, where the stand-in keeps its state for the run.
+    ''' </summary>
+    Public Function StartService() As String
+        If svcUrl Is Nothing Then
+            svcData = Path.Combine(Path.GetTempPath(), "chufang-" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(svcData)
+            For Each f As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "..", "stubs", "ChufangServer", "data"))
+                File.Copy(f, Path.Combine(svcData, Path.GetFileName(f)))
+            Next
+            Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            l.Start()
+            Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+            l.Stop()
+            Dim psi As New ProcessStartInfo("mono", "ChufangServer.exe 127.0.0.1 " & port & " """ & svcData & """ " & Process.GetCurrentProcess().Id)
+            psi.WorkingDirectory = Application.StartupPath
+            psi.UseShellExecute = False
+            psi.RedirectStandardOutput = True
+            If Process.Start(psi).StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException("ChufangServer did not start")
+            svcUrl = "http://127.0.0.1:" & port & "/cifangservice/cifangservice.asmx"
+        End If
+        cfsv = New oblavik.ChufangService With {.Url = svcUrl}
+        Return svcData
+    End Function
 End Module
