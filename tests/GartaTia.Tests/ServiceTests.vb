@@ -41,4 +41,27 @@ Public Class ServiceTests
         Assert.Equal({"2026-11-05", "10:00:00", "30", "处方：赵六"}, fm.lvMoney.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
         fm.Close()
     End Sub
+
+    <Fact>
+    Public Sub AccompanyingSymptomsFollowTheCollectedOnes()
+        StartService()
+        Dim fm As New frmselzs
+        formstyle = AppNames.standard
+        fm.CaseItemLists.Add("头痛")
+        Assert.Equal({"头晕", "恶心", "失眠"}, ListedWith(fm, "头晕"))
+        formstyle = AppNames.westmedicine
+        fm.CaseItemLists.Add("恶心")
+        Assert.Equal({"呕吐", "颈项强痛"}, ListedWith(fm, "呕吐"))
+        formstyle = AppNames.standard
+    End Sub
+
+    ''' <summary>ListWith once the loading thread has refilled it, starting with first.</summary>
+    Private Shared Function ListedWith(ByVal fm As frmselzs, ByVal first As String) As String()
+        Dim until As Date = Now.AddSeconds(10)
+        Do While (fm.ListWith.Items.Count = 0 OrElse fm.ListWith.Items(0).ToString() <> first) AndAlso Now < until
+            Threading.Thread.Sleep(50)
+        Loop
+        Threading.Thread.Sleep(200)
+        Return fm.ListWith.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
+    End Function
 End Class
