@@ -540,6 +540,7 @@ L0:
             Case AppNames.standard
                 ds = cfsv.GetAccompany(Me._zs)
         End Select
+        If ds Is Nothing Then Exit Sub
         Me.ListWith.Items.Clear()
         Dim dr As DataRow
 
