@@ -211,4 +211,30 @@ Public Class DataTests
         Assert.Equal({"李四2"}, names())
         fm.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ImportARemoteCaseWithAndWithoutSymptomItems()
+        UseStyle(AppNames.standard)
+        StartService()
+        Dim id As String = New BinglDataAdapter("-1").ImportBingl(1)
+        Dim p As oblavik.PatientInfo = New BinglDataAdapter(id).GetPatient()
+        Assert.Equal("王五", p.FullName)
+        Assert.Equal({"失眠", "心悸", "乏力"}, p.zss.Select(Function(z) z.ZSName).ToArray())
+        Assert.True(p.zss(0).IsSerious)
+        Assert.Equal("入睡困难", p.zss(0).Desc1)
+        Assert.Equal({0S, 2S, 0S}, {p.zss(0).Year, p.zss(0).Month, p.zss(0).Day})
+        Assert.Equal(CStr(BinglStatus.BinglFinished), New BinglDataAdapter(id).GetStatus())
+        Assert.StartsWith("酸枣仁", New BinglDataAdapter(id).GetChufang())
+
+        ' Without items the first complaint is the serious one, with its time and other features
+        ' found in the style's Time.xml and Otherwise.xml; a key item is ranked 2.
+        id = New BinglDataAdapter("-1").ImportBingl(9)
+        p = New BinglDataAdapter(id).GetPatient()
+        Assert.Equal({"头痛", "恶心", "失眠"}, p.zss.Select(Function(z) z.ZSName).ToArray())
+        Assert.True(p.zss(0).IsSerious)
+        Assert.Equal("午后", p.zss(0).Desc1)
+        Assert.Equal("胀痛", p.zss(0).Desc2)
+        Assert.False(p.zss(2).IsSerious)
+        Assert.Equal(2S, p.zss(2).Level)
+    End Sub
 End Class

@@ -16,6 +16,7 @@ Public Module TestEnv
         Dim dir As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests." & Process.GetCurrentProcess().Id.ToString())
         If pristineDb Is Nothing Then
             Directory.CreateDirectory(dir)
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Directory.Delete(dir, True)
             pristineDb = Path.Combine(dir, "pristine.db")
             Dim sql As String = Path.Combine(Application.StartupPath, "..", "001_GartaTia", "src", "db", "bingl.sql")
             Process.Start(New ProcessStartInfo("sh", "-c 'sqlite3 """ & pristineDb & """ < """ & sql & """'") With {.UseShellExecute = False}).WaitForExit()
