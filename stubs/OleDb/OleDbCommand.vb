@@ -121,11 +121,15 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function ExecuteNonQuery() As Integer
-            Return ToSqlite().ExecuteNonQuery()
+            Using cmd As SqliteCommand = ToSqlite()
+                Return cmd.ExecuteNonQuery()
+            End Using
         End Function
 
         Public Overrides Function ExecuteScalar() As Object
-            Return ToSqlite().ExecuteScalar()
+            Using cmd As SqliteCommand = ToSqlite()
+                Return cmd.ExecuteScalar()
+            End Using
         End Function
 
         Public Shadows Function ExecuteReader() As OleDbDataReader
@@ -133,7 +137,8 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
-            Return New OleDbDataReader(ToSqlite().ExecuteReader(behavior), mConn)
+            Dim cmd As SqliteCommand = ToSqlite()
+            Return New OleDbDataReader(cmd, cmd.ExecuteReader(behavior), mConn)
         End Function
 
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader

@@ -6,10 +6,12 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
     Public NotInheritable Class OleDbDataReader
         Inherits DbDataReader
+        Private ReadOnly mCmd As SqliteCommand
         Private ReadOnly mRd As SqliteDataReader
         Private ReadOnly mConn As OleDbConnection
 
-        Friend Sub New(ByVal rd As SqliteDataReader, ByVal conn As OleDbConnection)
+        Friend Sub New(ByVal cmd As SqliteCommand, ByVal rd As SqliteDataReader, ByVal conn As OleDbConnection)
+            mCmd = cmd
             mRd = rd
             mConn = conn
             mConn.Track(Me, True)
@@ -17,6 +19,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Sub Close()
             mRd.Close()
+            mCmd.Dispose()
             mConn.Track(Me, False)
         End Sub
 
