@@ -4,6 +4,30 @@ Imports GartaTia
 ''' Shared set-up for the tests: the style, a fresh database, and answering modal dialogs.
 ''' </summary>
 Public Module TestEnv
+    Private pristineDb As String
+
+    ''' <summary>
+    ''' Puts the program in a style as ModGena.Main does (formstyle, AppResPath in the program
+    ''' folder) and points cn, open, at a fresh bingl.db made from the shipped db\bingl.sql.
+    ''' </summary>
+    Friend Sub UseStyle(ByVal style As AppNames)
+        formstyle = style
+        AppResPath = Application.StartupPath & "\" & style.ToString()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests." & Process.GetCurrentProcess().Id.ToString())
+        If pristineDb Is Nothing Then
+            Directory.CreateDirectory(dir)
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Directory.Delete(dir, True)
+            pristineDb = Path.Combine(dir, "pristine.db")
+            Dim sql As String = Path.Combine(Application.StartupPath, "..", "001_GartaTia", "src", "db", "bingl.sql")
+            Process.Start(New ProcessStartInfo("sh", "-c 'sqlite3 """ & pristineDb & """ < """ & sql & """'") With {.UseShellExecute = False}).WaitForExit()
+        End If
+        If cn IsNot Nothing Then cn.Close()
+        File.Copy(pristineDb, Path.Combine(dir, "bingl.db"), True)
+        ' The connection type is named through cn's field, as both System.Data and GartaTia hold one.
+        cn = Activator.CreateInstance(GetType(ModGena).GetField("cn").FieldType, "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path.Combine(dir, "bingl.db"))
+        cn.Open()
+    End Sub
+
     ''' <summary>
     ''' Runs answer on the first visible open form of type T while the code under test waits in a
     ''' modal loop (ShowDialog), then stops looking. Returns the timer so a test can stop it.
@@ -21,5 +45,34 @@ Public Module TestEnv
                             End Sub
         tm.Start()
         Return tm
+    End Function
+
+    Private svcUrl As String
+    Private svcData As String
+    ''' <summary>
+    ''' Starts the prescription service stand-in (bin/ChufangServer.exe) once per run, on a free
+    ''' loopback port with a fresh copy of stubs/ChufangServer/data, and points cfsv at it. Returns
+    ''' the folder of that copy, where the stand-in keeps its state for the run.
+    ''' </summary>
+    Public Function StartService() As String
+        If svcUrl Is Nothing Then
+            svcData = Path.Combine(Path.GetTempPath(), "chufang-" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(svcData)
+            For Each f As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "..", "stubs", "ChufangServer", "data"))
+                File.Copy(f, Path.Combine(svcData, Path.GetFileName(f)))
+            Next
+            Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            l.Start()
+            Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+            l.Stop()
+            Dim psi As New ProcessStartInfo("mono", "ChufangServer.exe 127.0.0.1 " & port & " """ & svcData & """ " & Process.GetCurrentProcess().Id)
+            psi.WorkingDirectory = Application.StartupPath
+            psi.UseShellExecute = False
+            psi.RedirectStandardOutput = True
+            If Process.Start(psi).StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException("ChufangServer did not start")
+            svcUrl = "http://127.0.0.1:" & port & "/cifangservice/cifangservice.asmx"
+        End If
+        cfsv = New oblavik.ChufangService With {.Url = svcUrl}
+        Return svcData
     End Function
 End Module
