@@ -13,6 +13,7 @@ Public Module TestEnv
     Friend Sub UseStyle(ByVal style As AppNames)
         formstyle = style
         AppResPath = Application.StartupPath & "\" & style.ToString()
+        mAreaFile = AppResPath & "\Area.xml"
         Dim dir As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests." & Process.GetCurrentProcess().Id.ToString())
         If pristineDb Is Nothing Then
             Directory.CreateDirectory(dir)

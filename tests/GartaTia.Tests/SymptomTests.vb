@@ -1,0 +1,155 @@
+Imports System.Reflection
+Imports GartaTia
+
+''' <summary>
+''' Collecting a case's symptoms in frmselzs in each style, from the style folder's Part, Area,
+''' AreaQ, Time and Otherwise.xml, and an imported case split by Time and Otherwise.xml.
+''' KeyItem (level 2) and EmergencyItem (level 1) come from db\bingl.sql.
+''' </summary>
+Public Class SymptomTests
+    ''' <summary>A saved patient, and frmselzs opened on it as frmSelInfo.cmdSelectModel_Click opens it.</summary>
+    Private Shared Function OpenCollector(ByRef id As String) As frmselzs
+        id = New BinglDataAdapter().SaveBaseInfo(New oblavik.PatientInfo With {.BinglCode = "B9", .FullName = "张三",
+            .Gender = "男", .Wet = 60, .Birthday = #1980-05-06#, .BornAddr = "北京", .Address = "北京市", .Postcode = "100010",
+            .Telephone = "", .body_mainzs = "", .body_nextzs = "", .jjz = "", .filter = "", .DrName = "", .JZDate = Now})
+        Dim z As New frmselzs With {.IsSureColsed = False, .binglId = id, .Gender = "男"}
+        z.CaseItemLists.binglId = id
+        z.CaseItemLists.DataBind()
+        z.Show()
+        Return z
+    End Function
+
+    ''' <summary>Clicks a body part's button, then the tree, as a user does.</summary>
+    Private Shared Sub PickPart(ByVal z As frmselzs, ByVal part As String)
+        Dim b As Button = z.RadioButtonEx.Controls.OfType(Of Button).First(Function(x) x.Text = part)
+        b.Focus()
+        b.PerformClick()
+        z.TreeView1.Focus()
+    End Sub
+
+    Private Shared Sub Tick(ByVal z As frmselzs, ByVal ParamArray names() As String)
+        For Each name As String In names
+            z.TreeView1.SelectedNode = z.TreeView1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = name)
+        Next
+    End Sub
+
+    ''' <summary>Types key on the search tab and clicks each listed name.</summary>
+    Private Shared Function Search(ByVal z As frmselzs, ByVal key As String, ByVal ParamArray click() As String) As String()
+        z.txtSearchKey.Text = key
+        For Each name As String In click
+            z.ListQuery.SelectedItem = name
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(z.ListQuery, {EventArgs.Empty})
+        Next
+        Return z.ListQuery.Items.Cast(Of Object).Select(Function(o) o.ToString()).OrderBy(Function(s) s).ToArray()
+    End Function
+
+    ''' <summary>Selects the 查询 tab and waits while AreaQ.xml loads on its thread.</summary>
+    Private Shared Sub OpenSearchTab(ByVal z As frmselzs)
+        z.TabControl1.SelectedIndex = 1
+        Dim loaded As FieldInfo = GetType(frmselzs).GetField("IsLoad", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim until As Date = Now.AddSeconds(10)
+        Do Until CBool(loaded.GetValue(z)) OrElse Now > until
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>Ticks the named nodes in the modal dlgSelecter that click opens, then closes it.</summary>
+    Private Shared Sub Choose(ByVal click As Button, ByVal ParamArray names() As String)
+        WhenDialog(Of dlgSelecter)(Sub(d)
+                                      For Each n As TreeNode In d.tvwSelecter.Nodes
+                                          For Each c As TreeNode In n.Nodes
+                                              If names.Contains(c.Text) Then c.Checked = True
+                                          Next
+                                      Next
+                                      d.Close()
+                                  End Sub)
+        click.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub StandardCollectsByPartTreeAndSearchOrderedByLevel()
+        ' frmMainC opens bingl.db as cn in its constructor; UseStyle then puts a fresh one there.
+        If cn IsNot Nothing Then cn.Close()
+        fmMain = New frmMainC
+        StartService()
+        UseStyle(AppNames.standard)
+        Dim id As String = Nothing
+        Dim z As frmselzs = OpenCollector(id)
+        Assert.Equal("舌质", z.TreeView1.Nodes(0).Text)
+        Dim parts As String() = z.RadioButtonEx.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
+        Assert.Contains("男科", parts)
+        Assert.DoesNotContain("妇科", parts)
+
+        PickPart(z, "胸部")
+        Tick(z, "胸闷", "气短", "胸闷", "咳嗽", "胸痛")
+        Assert.Equal(",气短,咳嗽,胸痛,", z.CaseItemLists.CurrentZs)
+
+        OpenSearchTab(z)
+        PickPart(z, "头部")
+        z.RadioButton2.Checked = True
+        Assert.Equal({"偏头痛", "前额痛", "头痛"}.OrderBy(Function(s) s), Search(z, "痛", "头痛"))
+        z.RadioButton1.Checked = True
+        Assert.Equal({"失眠"}, Search(z, "眠", "失眠"))
+
+        Dim ci As CaseItem = z.CaseItemLists("头痛")
+        ci.chkSerious.Checked = True
+        Choose(ci.BtnTime, "午后")
+        Choose(ci.BtnOther, "胀痛")
+        Assert.Equal("午后", ci.txtTd1.Text)
+        Assert.Equal("胀痛", ci.txtTd2.Text)
+        z.CaseItemLists("失眠").txtYear.Text = "1"
+        z.Button1.PerformClick()
+
+        Assert.False(z.Visible)
+        Assert.Equal("头痛,胀痛,胸痛", z.mainzs)
+        Assert.Equal("失眠,咳嗽,气短,午后", z.nextzs)
+        Dim p As oblavik.PatientInfo = New BinglDataAdapter(id).GetPatient()
+        Assert.Equal(z.mainzs & "|" & z.nextzs, p.body_mainzs & "|" & p.body_nextzs)
+    End Sub
+
+    <Fact>
+    Public Sub WesternSearchesTheDatabaseListAndSplitsAtTheSeriousOnes()
+        StartService()
+        UseStyle(AppNames.westmedicine)
+        ' As ModGena.Main loads it for westmedicine.
+        dsSource = New DataSet
+        Dim oledb As Func(Of String, Object(), Object) = Function(t, args) Activator.CreateInstance(GetType(ModGena).Assembly.GetType("System.Data.OleDb." & t), args)
+        Dim c As Object = oledb("OleDbConnection", {"Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & AppResPath & "\AreaQ.db"})
+        c.Open()
+        oledb("OleDbDataAdapter", {oledb("OleDbCommand", {"select * from MenuItem", c})}).Fill(dsSource.Tables.Add("MenuItem"))
+        Dim id As String = Nothing
+        Dim z As frmselzs = OpenCollector(id)
+        Assert.Equal(1, z.TabControl1.TabCount)
+        Assert.Equal({"头痛", "腹痛", "胸痛"}.OrderBy(Function(s) s), Search(z, "痛", "胸痛", "头痛"))
+        Search(z, "泻", "腹泻")
+        z.CaseItemLists("腹泻").chkSerious.Checked = True
+        z.Button1.PerformClick()
+        Assert.Equal("腹泻", z.mainzs)
+        Assert.Equal("胸痛,头痛", z.nextzs)
+    End Sub
+
+    <Fact>
+    Public Sub ChineseMedicineSearchesAndSavesTheCaseInLevelOrder()
+        StartService()
+        UseStyle(AppNames.chinesemedicine)
+        Dim id As String = Nothing
+        Dim z As frmselzs = OpenCollector(id)
+        OpenSearchTab(z)
+        Search(z, "悸", "心悸")
+        Search(z, "发热", "发热")
+        Search(z, "抽", "抽搐")
+        z.Button1.PerformClick()
+        Assert.False(z.Visible)
+        Assert.Equal("(1)抽搐；(2)发热；(3)心悸；", GetBinglSummary(id))
+    End Sub
+
+    <Fact>
+    Public Sub ImportedCaseWithoutItemsIsSplitByTimeAndOtherwiseLists()
+        StartService()
+        UseStyle(AppNames.standard)
+        Dim id As String = New BinglDataAdapter().ImportBingl(9)
+        Dim zss As oblavik.zs() = New BinglDataAdapter(id).GetPatient().zss
+        Assert.Equal({"头痛|True|午后|胀痛", "恶心|False||", "失眠|False||"}.OrderBy(Function(s) s),
+                     zss.Select(Function(z) z.ZSName & "|" & z.IsSerious & "|" & z.Desc1 & "|" & z.Desc2).OrderBy(Function(s) s))
+    End Sub
+End Class
