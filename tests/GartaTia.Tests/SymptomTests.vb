@@ -3,7 +3,7 @@ Imports GartaTia
 
 ''' <summary>
 ''' Collecting a case's symptoms in frmselzs in each style, from the style folder's Part, Area,
-''' AreaQ, Time and Otherwise.xml, and an imported case split by Time and Otherwise.xml.
+''' AreaQ, Time and Otherwise.xml (an imported case split by Time and Otherwise.xml is in DataTests).
 ''' KeyItem (level 2) and EmergencyItem (level 1) come from db\bingl.sql.
 ''' </summary>
 Public Class SymptomTests
@@ -141,15 +141,5 @@ Public Class SymptomTests
         z.Button1.PerformClick()
         Assert.False(z.Visible)
         Assert.Equal("(1)抽搐；(2)发热；(3)心悸；", GetBinglSummary(id))
-    End Sub
-
-    <Fact>
-    Public Sub ImportedCaseWithoutItemsIsSplitByTimeAndOtherwiseLists()
-        StartService()
-        UseStyle(AppNames.standard)
-        Dim id As String = New BinglDataAdapter().ImportBingl(9)
-        Dim zss As oblavik.zs() = New BinglDataAdapter(id).GetPatient().zss
-        Assert.Equal({"头痛|True|午后|胀痛", "恶心|False||", "失眠|False||"}.OrderBy(Function(s) s),
-                     zss.Select(Function(z) z.ZSName & "|" & z.IsSerious & "|" & z.Desc1 & "|" & z.Desc2).OrderBy(Function(s) s))
     End Sub
 End Class
