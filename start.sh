@@ -3,6 +3,9 @@
 # needs; "liveupdate" as the style starts liveupdate3 instead. Run ./test.sh (or a build) first.
 set -euo pipefail
 cd "$(dirname "$0")"
+stubs/site/serve.sh >/dev/null
+# liveupdate3 opens this key for writing; Mono keeps LocalMachine as folders under /etc/mono/registry.
+mkdir -p /etc/mono/registry/LocalMachine/system/currentcontrolset/services/perfproc/performance
 style=${1:-standard}
 export MONO_IOMAP=all LANG=zh_CN.UTF-8
 app=GartaTia.exe

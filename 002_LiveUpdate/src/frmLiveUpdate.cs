@@ -172,7 +172,7 @@ namespace LiveUpdate
 				"LiveUpdate",MessageBoxButtons.OK,MessageBoxIcon.Information);
 
 			ProcessStartInfo appInfo = new ProcessStartInfo();
-			appInfo.FileName="GartaTia.exe";
+			appInfo.FileName=Path.Combine(StartupPath,"GartaTia.exe");
 			appInfo.WorkingDirectory=StartupPath;
 			Process.Start(appInfo);
 			Close();
@@ -181,8 +181,8 @@ namespace LiveUpdate
 		private bool IsInsideStartupPath(string fullPath)
 		{
 			string basePath = Path.GetFullPath(StartupPath);
-			if(!basePath.EndsWith("\\"))
-				basePath += "\\";
+			if(!basePath.EndsWith(Path.DirectorySeparatorChar.ToString()))
+				basePath += Path.DirectorySeparatorChar;
 			return fullPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase);
 		}
 
