@@ -1,8 +1,17 @@
 ' Stand-in for the Windows shell's open off Windows (Mono's shell-execute on Linux never reaches a
 ' viewer): Process.Start of a document or web address hands it to xdg-open, the desktop's opener; a
 ' program (.exe) starts as before through System's own Process. Compiled into GartaTia only where
-' the OS is not Windows; only the members the program calls.
+' the OS is not Windows; only the members the program calls. Marked Embedded so that it stays
+' GartaTia's own: assemblies that reference GartaTia (the tests) see System's Process alone.
+Namespace Global.Microsoft.CodeAnalysis
+    <Embedded>
+    Friend NotInheritable Class EmbeddedAttribute
+        Inherits Attribute
+    End Class
+End Namespace
+
 Namespace Global.System.Diagnostics
+    <Microsoft.CodeAnalysis.Embedded>
     Friend Class Process
         Private Shared ReadOnly Real As Type = GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process")
 
