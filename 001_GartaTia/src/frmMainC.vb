@@ -198,7 +198,7 @@ Public Class frmMainC
             ReDim Preserve adv(I)
             subitemNode = xmlItem.ChildNodes(I)
             adv(I).Text = subitemNode.InnerText
-            nodeAttr = subitemNode.Attributes.Item("fontcolor")
+            nodeAttr = subitemNode.Attributes("fontcolor")
             If nodeAttr Is Nothing Then
                 adv(I).ForeColor = Color.Blue
             Else
@@ -206,7 +206,7 @@ Public Class frmMainC
                 ' shorter or non-hex value throws and goes to the error path below.
                 adv(I).ForeColor = Color.FromArgb(Convert.ToInt32(nodeAttr.Value.Substring(1, 2), 16), Convert.ToInt32(nodeAttr.Value.Substring(3, 2), 16), Convert.ToInt32(nodeAttr.Value.Substring(5, 2), 16))
             End If
-            nodeAttr = subitemNode.Attributes.Item("url")
+            nodeAttr = subitemNode.Attributes("url")
             If nodeAttr Is Nothing Then
                 adv(I).Url = "http://www.vendor.example"
             Else

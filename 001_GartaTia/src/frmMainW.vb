@@ -171,7 +171,7 @@ Public Class frmMainW
             ReDim Preserve adv(i)
             node = root.ChildNodes.Item(i)
             adv(i).Text = node.InnerText
-            attr = node.Attributes.Item("fontcolor")
+            attr = node.Attributes("fontcolor")
             If Not attr Is Nothing Then
                 ' The colour must be "#RRGGBB"; for "#FF8000" the three pairs give 255, 128, 0.
                 ' Any other form raises and is handled at L0.
@@ -179,7 +179,7 @@ Public Class frmMainW
             Else
                 adv(i).ForeColor = Color.Blue
             End If
-            attr = node.Attributes.Item("url")
+            attr = node.Attributes("url")
             If Not attr Is Nothing Then
                 adv(i).Url = attr.Value
             Else

@@ -45,4 +45,19 @@ Public Module TestEnv
         tm.Start()
         Return tm
     End Function
+
+    Private siteServer As Process
+    ''' <summary>
+    ''' Serves the maker's web site stand-in (stubs/site/serve.sh: its names in the hosts file,
+    ''' 127.0.0.1 port 80) unless a server answers there already; one started here stops with the run.
+    ''' </summary>
+    Public Sub UseSite()
+        If siteServer IsNot Nothing Then Exit Sub
+        Dim serve As Process = Process.Start(New ProcessStartInfo("bash", Path.Combine(Application.StartupPath, "..", "stubs", "site", "serve.sh")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim pid As String = serve.StandardOutput.ReadToEnd().Trim()
+        serve.WaitForExit()
+        If pid = "" Then Exit Sub
+        siteServer = Process.GetProcessById(CInt(pid))
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() siteServer.Kill()
+    End Sub
 End Module

@@ -72,7 +72,9 @@ public class UpgradeTests : IDisposable
         while (td.IsAlive) { Application.DoEvents(); Thread.Sleep(20); }
         tm.Stop();
         Assert.True(client.WaitForExit(5000));
-        Assert.Contains("3.110901", ((Label)Field(f, "lab1")).Text);
+        var info = new XmlDocument();
+        info.Load(Path.Combine(Site, "download/LiveUpdate3/LiveUpdateInfo.xml"));
+        Assert.Contains(info.DocumentElement.Attributes[0].Value, ((Label)Field(f, "lab1")).Text);
         Assert.Equal(File.ReadAllBytes(Path.Combine(Site, "download/LiveUpdate3/ReadMe.txt")), File.ReadAllBytes(Path.Combine(Bin, "ReadMe.txt")));
         // It went on to start bin/GartaTia.exe (under mono); that run is not wanted here.
         foreach (var p in Process.GetProcesses())
@@ -92,7 +94,7 @@ public class UpgradeTests : IDisposable
         Process.Start("chmod", "+x " + Path.Combine(app, "GartaTia.exe")).WaitForExit();
         var f = new frmLiveUpdate();
         var xf = new XmlDocument();
-        xf.LoadXml("<UpdateFileList version='3.110901'><filelist>../outside.txt</filelist><filelist>ReadMe.txt</filelist></UpdateFileList>");
+        xf.LoadXml("<UpdateFileList version='3.120301'><filelist>../outside.txt</filelist><filelist>ReadMe.txt</filelist></UpdateFileList>");
         typeof(frmLiveUpdate).GetField("xf", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(f, xf);
         typeof(frmLiveUpdate).GetField("StartupPath", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(f, app);
         f.Show();
