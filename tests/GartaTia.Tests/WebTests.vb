@@ -110,6 +110,22 @@ Public Class WebTests
         w.Show()
         Assert.Equal("现在最新版本号为" & version & "，建议您尽快升级为最新版本！", w.Label10.Text)
         Assert.True(w.Panel1.Visible)
+        ' 升级 starts liveupdate3 from the program folder (closed again here) and slides the notice away.
+        w.Button1.PerformClick()
+        Assert.True(w.Timer2.Enabled)
+        Dim started As Integer = 0
+        For Each p As Process In Process.GetProcesses()
+            Dim cmd As String = ""
+            Try
+                cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
+            Catch ex As IOException
+            End Try
+            If cmd.Contains(Application.StartupPath) AndAlso cmd.Contains("liveupdate3.exe") Then
+                p.Kill()
+                started += 1
+            End If
+        Next
+        Assert.Equal(1, started)
         w.Dispose()
     End Sub
 
@@ -128,11 +144,15 @@ Public Class WebTests
     End Sub
 
     <Fact>
-    Public Sub ReportDiseaseLookupAndWebLinksOpen()
+    Public Sub HtmlReportOpens()
         Dim report As New clsReport
         report.OpenReport()
         AssertOpened(Path.Combine(Application.StartupPath, "standard", "report.html"))
+    End Sub
 
+    <Fact>
+    Public Sub DiseaseLookupOpensItsPage()
+        File.Delete(Path.Combine(Application.StartupPath, "xyDetail.xml"))
         Dim c As frmMainC = NewMainC()
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
@@ -149,11 +169,20 @@ Public Class WebTests
         Raise(c.PicXymemo, "OnClick", EventArgs.Empty)
         AssertOpened("file://" & Path.Combine(Application.StartupPath, "xyDetail.xml"))
         Assert.Contains("<疾病名称>2型糖尿病</疾病名称>", File.ReadAllText(Path.Combine(Application.StartupPath, "xyDetail.xml")))
+        c.Dispose()
+    End Sub
 
+    <Fact>
+    Public Sub WebLinksOpen()
+        Dim c As frmMainC = NewMainC()
         Raise(c.PicWan, "OnClick", EventArgs.Empty)
         AssertOpened("http://www.vendor.example")
         Raise(c.PictureBox1, "OnClick", EventArgs.Empty)
         AssertOpened("http://www.vendor.example/docpage/c84/200812/1219_84_1098.htm")
         c.Dispose()
+        Dim w As New frmMainW
+        Raise(w.PicWan, "OnClick", EventArgs.Empty)
+        AssertOpened("http://www.docsvc.example")
+        w.Dispose()
     End Sub
 End Class
