@@ -131,11 +131,7 @@ Public Class DataTests
                                     f.Controls.OfType(Of TextBox)().First().Text = "支气管,高血压"
                                     DirectCast(f.AcceptButton, Button).PerformClick()
                                 End Sub)
-            Try
-                Raise(fm.PicXymemo, "OnClick")
-            Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
-                ' Showing the written file is left to the shell's open (Process.Start), not tested here.
-            End Try
+            Raise(fm.PicXymemo, "OnClick")
         Finally
             Environment.CurrentDirectory = cwd
         End Try

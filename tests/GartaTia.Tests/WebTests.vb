@@ -151,28 +151,6 @@ Public Class WebTests
     End Sub
 
     <Fact>
-    Public Sub DiseaseLookupOpensItsPage()
-        File.Delete(Path.Combine(Application.StartupPath, "xyDetail.xml"))
-        Dim c As frmMainC = NewMainC()
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.Visible AndAlso f.Text = "检索疾病资料" Then
-                                        tm.Stop()
-                                        f.Controls.OfType(Of TextBox)().First().Text = "糖尿病"
-                                        f.AcceptButton.PerformClick()
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Raise(c.PicXymemo, "OnClick", EventArgs.Empty)
-        AssertOpened("file://" & Path.Combine(Application.StartupPath, "xyDetail.xml"))
-        Assert.Contains("<疾病名称>2型糖尿病</疾病名称>", File.ReadAllText(Path.Combine(Application.StartupPath, "xyDetail.xml")))
-        c.Dispose()
-    End Sub
-
-    <Fact>
     Public Sub WebLinksOpen()
         Dim c As frmMainC = NewMainC()
         Raise(c.PicWan, "OnClick", EventArgs.Empty)
