@@ -9,6 +9,8 @@ for p in 002_LiveUpdate/src/*.csproj stubs/*/*.*proj tests/*/*.*proj; do
 done
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe* bin/
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.runner.*.dll bin/
+# The program reads its appSettings from the running exe's .config: under xunit, xunit.console.exe.config.
+{ sed '/<\/configuration>/d' bin/xunit.console.exe.config; sed -n '/<appSettings>/,/<\/appSettings>/p' bin/GartaTia.exe.config; echo '</configuration>'; } > bin/xunit.config.tmp && mv bin/xunit.config.tmp bin/xunit.console.exe.config
 cd bin
 set +e
 timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe $(ls *.Tests.dll) -noappdomain -parallel none -xml test-results.xml

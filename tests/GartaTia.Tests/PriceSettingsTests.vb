@@ -3,26 +3,56 @@ Imports GartaTia
 
 Public Class PriceSettingsTests
     ''' <summary>Clicks a control the way a mouse click does, through its OnClick.</summary>
-    Friend Shared Sub Click(ByVal c As Control)
+    Private Shared Sub Click(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Opens 价格设置 from the style's main window, shown against the site stand-in.</summary>
+    Private Shared Function OpenPrice(ByVal main As Form, ByVal picAstant As Control) As frmPrice
+        UseSite()
+        fmMain = main
+        main.Show()
+        Click(picAstant)
+        Dim fm As frmPrice = fmMain.fmprice
+        fm.IsSureColsed = False
+        Return fm
+    End Function
+
+    <Fact>
+    Public Sub StandardPriceChangesOnTwoPagesAreSavedToPriceXml()
+        UseStyle(AppNames.standard)
+        Dim file As String = AppResPath & "\price.xml", original() As Byte = IO.File.ReadAllBytes(file)
+        Try
+            Dim keep As Object = cn
+            Dim main As New frmMainC
+            cn = keep
+            Dim fm As frmPrice = OpenPrice(main, main.PicAstant)
+            Assert.Equal("第 1/2 页", fm.labPage.Text)
+            fm.dgPrice.Rows(0).Cells(2).Value = 0.07D
+            fm.BtnNext.PerformClick()
+            Assert.Equal("第 2/2 页", fm.labPage.Text)
+            Assert.Equal("半夏", fm.dgPrice.Rows(0).Cells(1).Value)
+            fm.dgPrice.Rows(0).Cells(2).Value = 0.5D
+            fm.BtnSave.PerformClick()
+            Assert.Equal("保存成功", fm.labState.Text)
+            Dim saved As New DataSet
+            saved.ReadXml(file)
+            Assert.Equal({"0.07", "0.5"}, {saved.Tables("price").Select("ym='川芎'")(0)("jg").ToString, saved.Tables("price").Select("ym='半夏'")(0)("jg").ToString})
+            main.Close()
+        Finally
+            IO.File.WriteAllBytes(file, original)
+        End Try
     End Sub
 
     <Fact>
     Public Sub WesternPriceSaveUploadsTheRangeThatLimitsPrescriptions()
+        UseStyle(AppNames.westmedicine)
         StartService()
-        formstyle = AppNames.westmedicine
-        AppResPath = Application.StartupPath & "\westmedicine"
         curUserID = "demo"
         Dim file As String = AppResPath & "\wPrice.xml", original() As Byte = IO.File.ReadAllBytes(file)
         Try
             Dim main As New frmMainW
-            fmMain = main
-            ' The update check at load fails without the update site and says so.
-            Dim tm As Timer = WhenDialog(Of frmMsg)(Sub(f) f.BtnOk.PerformClick())
-            main.Show()
-            tm.Stop()
-            Click(main.PicAstant)
-            Dim fm As frmPrice = main.fmprice
+            Dim fm As frmPrice = OpenPrice(main, main.PicAstant)
             Assert.Equal(800, fm.Width)
             ' 对乙酰氨基酚片 leaves the stock (price 0) and 布洛芬缓释胶囊 joins it.
             fm.dgPrice.Rows(0).Cells("jg").Value = 0D
@@ -35,7 +65,6 @@ Public Class PriceSettingsTests
             Dim ask = Function(range As String) cfsv.wRecipeService(New oblavik.PatientInfo With {.UserId = Cipher("demo", "lijfe"), .body_mainzs = "发热", .body_nextzs = ""}, range).Recipe
             Assert.Equal("布洛芬缓释胶囊 0.3g", ask("3,"))
             Assert.Equal("对乙酰氨基酚片 0.5g，布洛芬缓释胶囊 0.3g", ask("1"))
-            fm.IsSureColsed = False
             main.Close()
         Finally
             IO.File.WriteAllBytes(file, original)
