@@ -100,10 +100,6 @@ Public Class DataTests
         Assert.Equal("发热,胸痛,咳嗽", GetBinglSummary(bare))
     End Sub
 
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String)
-        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Answers the dialog that opens with OK, then closes the next window to show (the message).</summary>
     Private Shared Sub AnswerOkThenCloseMessage()
         WhenDialog(Of Form)(Sub(f)

@@ -2,17 +2,12 @@ Imports System.Reflection
 Imports GartaTia
 
 Public Class PriceSettingsTests
-    ''' <summary>Clicks a control the way a mouse click does, through its OnClick.</summary>
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Opens 价格设置 from the style's main window, shown against the site stand-in.</summary>
     Private Shared Function OpenPrice(ByVal main As Form, ByVal picAstant As Control) As frmPrice
         UseSite()
         fmMain = main
         main.Show()
-        Click(picAstant)
+        Raise(picAstant, "OnClick")
         Dim fm As frmPrice = fmMain.fmprice
         fm.IsSureColsed = False
         Return fm

@@ -30,10 +30,6 @@ Public Class ReportTests
         Return rp
     End Function
 
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
-
     <Fact>
     Public Sub CrystalReportShowsTheCaseAndStepsItsPages()
         Dim id As String = FinishedCase(AppNames.westmedicine, "对乙酰氨基酚片 0.5g，布洛芬缓释胶囊 0.3g")

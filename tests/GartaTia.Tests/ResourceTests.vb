@@ -2,10 +2,6 @@ Imports System.Reflection
 Imports GartaTia
 
 Public Class ResourceTests
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Hovering each toolbar and title picture swaps in its ImageList image, and leaving swaps it back.</summary>
     Private Shared Sub AssertHoverSwaps(ByVal fm As Form, ByVal ParamArray names() As String)
         For Each name As String In names

@@ -38,7 +38,7 @@ Public Class SymptomTests
         z.txtSearchKey.Text = key
         For Each name As String In click
             z.ListQuery.SelectedItem = name
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(z.ListQuery, {EventArgs.Empty})
+            Raise(z.ListQuery, "OnClick")
         Next
         Return z.ListQuery.Items.Cast(Of Object).Select(Function(o) o.ToString()).OrderBy(Function(s) s).ToArray()
     End Function

@@ -48,6 +48,11 @@ Public Module TestEnv
         Return tm
     End Function
 
+    ''' <summary>Raises a control's event as the user's action does, through its protected On... method.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {If(e, EventArgs.Empty)})
+    End Sub
+
     Private siteServer As Process
     ''' <summary>
     ''' Serves the maker's web site stand-in (stubs/site/serve.sh: its names in the hosts file,

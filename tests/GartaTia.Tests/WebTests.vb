@@ -35,10 +35,6 @@ Public Class WebTests
         Assert.Contains(what, If(File.Exists(Opened), File.ReadAllLines(Opened), New String() {}))
     End Sub
 
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
-
     Private Shared Sub Tick(ByVal fm As Form, ByVal label As Label)
         label.Tag = Nothing
         For i As Integer = 1 To 100

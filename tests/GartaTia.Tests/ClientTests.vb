@@ -1,0 +1,150 @@
+Imports System.Collections.Specialized
+Imports GartaTia
+
+''' <summary>
+''' The program as a user starts and drives it: ModGena.Main in each style, the main window's
+''' buttons, and the new report window with its restrictions and famous doctors.
+''' </summary>
+Public Class ClientTests
+    ''' <summary>Sets an appSettings value as GartaTia.exe.config would hold it.</summary>
+    Private Shared Sub SetAppSetting(ByVal key As String, ByVal value As String)
+        Dim settings As NameValueCollection = Configuration.ConfigurationManager.AppSettings
+        GetType(NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(settings, False, Nothing)
+        settings.Set(key, value)
+    End Sub
+
+    ''' <summary>Runs ModGena.Main in a style while answer drives the window it opens.</summary>
+    Private Shared Sub RunMain(Of T As Form)(ByVal style As String, ByVal answer As Action(Of T))
+        UseSite()
+        SetAppSetting("FormStyleName", style)
+        Dim keep = cn, keepsvc = cfsv
+        WhenDialog(answer)
+        Try
+            ModGena.Main()
+        Finally
+            cn = keep
+            cfsv = keepsvc
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartsInEachStyleAndRefusesAnUnknownOne()
+        Dim keptOpen As Boolean
+        RunMain(Of frmMainC)("standard", Sub(f)
+                                             Raise(f.PicWinMax, "OnClick")
+                                             WhenDialog(Of frmMsg)(Sub(m)
+                                                                       m.BtnCancel.PerformClick()
+                                                                       keptOpen = f.Visible
+                                                                       WhenDialog(Of frmMsg)(Sub(m2) m2.BtnOk.PerformClick())
+                                                                       Raise(f.PicWinExt, "OnClick")
+                                                                   End Sub)
+                                             Raise(f.PicWinExt, "OnClick")
+                                         End Sub)
+        Assert.True(keptOpen)
+        Assert.Equal(AppNames.standard, formstyle)
+
+        RunMain(Of frmMainW)("westmedicine", Sub(f) f.Dispose())
+        Assert.Equal(AppNames.westmedicine, formstyle)
+        Assert.NotEmpty(dsSource.Tables("MenuItem").Rows)
+        Assert.NotEmpty(dsMedicine.Tables(0).Rows)
+
+        RunMain(Of frmMainC)("chinesemedicine", Sub(f) f.Dispose())
+        Assert.Equal(AppNames.chinesemedicine, formstyle)
+
+        Dim shown As String = Nothing
+        RunMain(Of frmMsg)("bogus", Sub(m)
+                                        shown = m.labMsg.Text
+                                        m.BtnOk.PerformClick()
+                                    End Sub)
+        Assert.Equal("配置文件错误", shown)
+    End Sub
+
+    ''' <summary>A new report window in a main window, as 新建报告 opens it for a logged-on user.</summary>
+    Private Shared Function NewReport(ByVal style As AppNames) As frmSelInfo
+        UseStyle(style)
+        curUserID = "demo"
+        Dim main As Form = If(style = AppNames.westmedicine, CType(New frmMainW, Form), New frmMainC)
+        UseStyle(style)
+        UseSite()
+        fmMain = main
+        main.Show()
+        Raise(main.Controls.Find("PicNew", True)(0), "OnClick")
+        Return fmMain.current_frmSelInfo
+    End Function
+
+    <Fact>
+    Public Sub NewReportChecksThePatientFormThenSaves()
+        Dim fm As frmSelInfo = NewReport(AppNames.standard)
+        Dim shown As String = Nothing
+        WhenDialog(Of frmMsg)(Sub(m)
+                                  shown = m.labMsg.Text
+                                  m.BtnOk.PerformClick()
+                              End Sub)
+        Raise(fm.cmdSave, "OnClick")
+        Assert.Equal("患者信息填写不完整！", shown)
+        Assert.Equal(-1, CInt(fm.BinglId))
+
+        fm.txtName.Text = "李四"
+        fm.txtbornin.Text = "北京"
+        fm.txtAddr.Text = "北京市东城区"
+        fm.txtPostcode.Text = "100000"
+        Raise(fm.cmdSave, "OnClick")
+        Dim saved As oblavik.PatientInfo = New BinglDataAdapter(fm.BinglId).GetPatient()
+        Assert.Equal("李四", saved.FullName)
+        Assert.Equal("男", saved.Gender)
+        Assert.Equal("会诊中心", saved.DrName)
+        Assert.Equal("报告-李四", fm.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FamousDoctorsAreChosenForTheCase()
+        Dim fm As frmSelInfo = NewReport(AppNames.standard)
+        fm.txtName.Text = "王五" : fm.txtbornin.Text = "上海" : fm.txtAddr.Text = "上海市" : fm.txtPostcode.Text = "200000"
+        fm.RadioButton2.Checked = True
+        WhenDialog(Of frmselancientry)(Sub(d)
+                                           d.lvdoctors.Items(0).Checked = True
+                                           d.lvdoctors.Items(2).Checked = True
+                                           WhenDialog(Of frmMsg)(Sub(m) m.BtnOk.PerformClick())
+                                           d.Button1.PerformClick()
+                                       End Sub)
+        fm.RadioButton2.PerformClick()
+        Raise(fm.cmdSave, "OnClick")
+        Assert.Equal("孙思邈,神农", New BinglDataAdapter(fm.BinglId).GetPatient().DrName)
+    End Sub
+
+    <Fact>
+    Public Sub WesternRestrictionsAreKeptWithTheCase()
+        RunMain(Of frmMainW)("westmedicine", Sub(f) f.Dispose())
+        Dim fm As frmSelInfo = NewReport(AppNames.westmedicine)
+        fm.txtName.Text = "赵六" : fm.txtbornin.Text = "天津" : fm.txtAddr.Text = "天津市" : fm.txtPostcode.Text = "300000"
+        Raise(fm.btnRestrict, "OnClick")
+        Dim r As frmRestrict = fm.fmRestrict
+        r.chk2.Checked = True
+        r.chk4.Checked = True
+        r.chk2.Checked = False
+        Dim drug As String = dsMedicine.Tables(0).Rows(0)("Name").ToString()
+        r.txtGuoMin.Text = drug.Substring(0, 1)
+        Assert.True(r.lstGuoMin.Visible)
+        r.lstGuoMin.SelectedIndex = 0
+        Raise(r.lstGuoMin, "OnClick")
+        r.rb2.Checked = True
+        r.cb1.Checked = True
+        Raise(r.btnOk, "OnClick")
+        Assert.False(r.Visible)
+        Assert.Equal("3,4,", r.ComputeRange)
+        Raise(fm.cmdSave, "OnClick")
+        Dim saved As oblavik.PatientInfo = New BinglDataAdapter(fm.BinglId).GetPatient()
+        Assert.Equal(",过敏体质,", saved.jjz)
+        Assert.Contains(drug, saved.filter)
+    End Sub
+
+    <Fact>
+    Public Sub TipsListTheLowAccompanyingSymptoms()
+        StartService()
+        Dim fm As New frmTips("头痛")
+        Dim items = fm.lvdoctors.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+        Assert.NotEmpty(items)
+        Assert.DoesNotContain("头痛", items)
+        Assert.Equal(cfsv.GetLowAccompany("头痛").Split(";"c), items)
+    End Sub
+End Class
