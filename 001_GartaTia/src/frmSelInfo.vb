@@ -38,7 +38,7 @@ Public Class frmSelInfo
             Me.txtName.Text = .FullName
             Me.combSex.Text = .Gender
             Me.txtWet.Text = .Wet
-            Me.txtBirthday.Text = .Birthday
+            Me.txtBirthday.Value = .Birthday
             Me.txtbornin.Text = .BornAddr
             Me.txtAddr.Text = .Address
             Me.txtPostcode.Text = .Postcode

@@ -64,4 +64,97 @@ Public Class ServiceTests
         Threading.Thread.Sleep(200)
         Return fm.ListWith.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
     End Function
+
+    ''' <summary>A case of the style in use, saved as frmSelInfo and frmselzs save it, with these symptoms.</summary>
+    Private Shared Function SavedCase(ByVal ParamArray zs() As String) As String
+        Dim id As String = New BinglDataAdapter().SaveBaseInfo(New oblavik.PatientInfo With {.BinglCode = "S1", .FullName = "孙一", .Gender = "男",
+            .Wet = 65, .Birthday = #1980-01-02#, .BornAddr = "示例省", .Address = "示例市", .Postcode = "100000", .Telephone = "",
+            .body_mainzs = zs(0), .body_nextzs = String.Join(",", zs.Skip(1)), .WeiShu = 4, .JiLiang = 7, .DrName = "会诊中心", .JZDate = Now})
+        Dim list As New CaseItemList With {.binglId = id}
+        For Each z As String In zs
+            list.Add(z)
+        Next
+        list.SaveToDB()
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub SubmittedCaseGetsItsPrescriptionStoredFinished()
+        UseStyle(AppNames.standard)
+        StartService()
+        Dim id As String = SavedCase("头痛", "咳嗽")
+        Dim data As New clsGetCfData With {.BinglId = id, .patient = New BinglDataAdapter(id).GetPatient()}
+        data.patient.UserId = Cipher("demo", "lijfe")
+        Dim said As New List(Of String)
+        AddHandler data.FinishGetData, Sub(r) said.Add(r)
+        data.GetAllofDataFromServer()
+        Assert.Equal({"1", "0"}, said)
+        Assert.Equal(CStr(BinglStatus.BinglFinished), New BinglDataAdapter(id).GetStatus())
+        Assert.Equal("杏仁 10g，桔梗 6g，甘草 6g，川芎 10g", New BinglDataAdapter(id).GetChufang())
+    End Sub
+
+    <Fact>
+    Public Sub ShortBalanceShowsTheServiceErrorInsteadOfAReport()
+        UseStyle(AppNames.standard)
+        StartService()
+        curUserID = "poor"
+        fmMain = New frmMainC
+        Dim id As String = SavedCase("头痛")
+        Dim fm As New frmSelInfo(id) With {.IsSureColsed = False}
+        fm.Show()
+        fm.cmdSubmit.PerformClick()
+        Dim until As Date = Now.AddSeconds(10)
+        Do While Not fm.cmdSubmit.Enabled AndAlso Now < until
+            Application.DoEvents()
+        Loop
+        Assert.Equal("余额不足：余额 5 元，本次需 30 元", fm.Label10.Text)
+        Assert.True(fm.Panel1.Visible)
+        Assert.Equal(CStr(BinglStatus.BinglUnfinished), New BinglDataAdapter(id).GetStatus())
+        fm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RemoteCasesSearchedAndImported()
+        UseStyle(AppNames.standard)
+        StartService()
+        curUserID = "demo"
+        Dim fm As New frmBrowBingl With {.IsSureColsed = False}
+        fm.Show()
+        fm.txtBinglDate.Value = #2026-11-30#
+        fm.datend.Value = #2026-12-01#
+        fm.Button2.PerformClick()
+        Assert.Equal({"王五"}, fm.lvBingl.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text))
+        fm.lvBingl.Items(0).Selected = True
+        WhenDialog(Of frmMsg)(Sub(m) m.BtnOk.PerformClick())
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fm.ToolBar2, {New ToolBarButtonClickEventArgs(fm.ToolBar2.Buttons(0))})
+        fm.BtnSearch.PerformClick()
+        Assert.Equal({"王五" & BinglStatus.BinglFinished}, fm.lvBingl.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & i.SubItems(5).Text))
+        Assert.StartsWith("酸枣仁 15g", New BinglDataAdapter(fm.lvBingl.Items(0).Tag.ToString()).GetChufang())
+        fm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DifferentialDiagnosisTickedIsSavedToTheCase()
+        UseStyle(AppNames.westmedicine)
+        StartService()
+        curUserID = "demo"
+        fmMain = New frmMainC
+        Dim id As String = SavedCase("头痛", "恶心")
+        Dim fm As New frmSelInfo(id) With {.IsSureColsed = False}
+        fm.Show()
+        Dim diseases() As String = Nothing
+        WhenDialog(Of frmDiagnosis)(Sub(d)
+                                        Dim items = d.DiagItems.Controls.OfType(Of DiagItem)()
+                                        diseases = items.Select(Function(i) i.LabDisease.Text).ToArray()
+                                        items.First().Controls.OfType(Of CheckBox).First(Function(c) c.Text = "呕吐").Checked = True
+                                        WhenDialog(Of frmMsg)(Sub(m) m.BtnOk.PerformClick())
+                                        d.Button2.PerformClick()
+                                    End Sub)
+        fm.cmdDiagnosis.PerformClick()
+        Assert.Equal({"1、 偏头痛", "2、 急性上呼吸道感染", "3、 急性胃肠炎"}, diseases)
+        Assert.Contains("呕吐", New BinglDataAdapter(id).GetPatient().zss.Select(Function(z) z.ZSName))
+        Assert.Contains("呕吐", fm.txtmainz.Text & "," & fm.txtnextz.Text)
+        fm.Close()
+        formstyle = AppNames.standard
+    End Sub
 End Class
