@@ -57,7 +57,7 @@ Public Class Service
     End Function
 
     ''' <summary>Items of the symptoms' table rows in symptom order, at most WeiShu; charges the fee and keeps the case.</summary>
-    Shared Function Prescribe(ByVal pi As PatientInfo, ByVal western As Boolean, ByVal rangex As String) As PatientInfo
+    Private Shared Function Prescribe(ByVal pi As PatientInfo, ByVal western As Boolean, ByVal rangex As String) As PatientInfo
         Dim accounts As List(Of String()) = ReadTable("accounts.txt")
         Dim user As String = Plain(pi.UserId)
         Dim acc() As String = accounts.Find(Function(r) r(0) = user)
@@ -99,12 +99,12 @@ Public Class Service
     End Function
 
     ''' <summary>The names in zss, else those in body_mainzs and body_nextzs.</summary>
-    Shared Function Symptoms(ByVal pi As PatientInfo) As List(Of String)
+    Private Shared Function Symptoms(ByVal pi As PatientInfo) As List(Of String)
         If pi.zss IsNot Nothing AndAlso pi.zss.Length > 0 Then Return pi.zss.Select(Function(z) z.ZSName).ToList()
         Return (pi.body_mainzs & "," & pi.body_nextzs).Split(Seps, StringSplitOptions.RemoveEmptyEntries).ToList()
     End Function
 
-    Shared Sub AddItems(ByVal list As String, ByVal items As List(Of String), ByVal names As List(Of String), ByVal most As Decimal, ByVal allowed As HashSet(Of String))
+    Private Shared Sub AddItems(ByVal list As String, ByVal items As List(Of String), ByVal names As List(Of String), ByVal most As Decimal, ByVal allowed As HashSet(Of String))
         For Each item As String In list.Split("，"c)
             Dim name As String = item.Trim().Split(" "c)(0)
             If (most <= 0 OrElse items.Count < most) AndAlso Not names.Contains(name) AndAlso (allowed Is Nothing OrElse allowed.Contains(name)) Then
@@ -147,7 +147,7 @@ Public Class Service
         Return String.Join(";", Accompanying(zs, 1))
     End Function
 
-    Shared Function Accompanying(ByVal zs As String, ByVal col As Integer) As List(Of String)
+    Private Shared Function Accompanying(ByVal zs As String, ByVal col As Integer) As List(Of String)
         Dim given() As String = If(zs, "").Split(Seps, StringSplitOptions.RemoveEmptyEntries)
         Dim found As New List(Of String)
         For Each a() As String In ReadTable("accompany.txt").FindAll(Function(r) given.Contains(r(0)))
@@ -167,7 +167,7 @@ Public Class Service
         Return Query(uid, PatientName, DateFrom, DateTo, Function(k) flag <> 1 OrElse k.Western)
     End Function
 
-    Shared Function Query(ByVal uid As String, ByVal name As String, ByVal DateFrom As String, ByVal DateTo As String, ByVal kind As Func(Of KeptCase, Boolean)) As PatientInfo()
+    Private Shared Function Query(ByVal uid As String, ByVal name As String, ByVal DateFrom As String, ByVal DateTo As String, ByVal kind As Func(Of KeptCase, Boolean)) As PatientInfo()
         Dim user As String = Plain(uid)
         Return ReadCases().Where(Function(k) k.User = user AndAlso kind(k) AndAlso (name = "" OrElse k.Patient.FullName = name) AndAlso
                                      k.Patient.JZDate.Date >= CDate(DateFrom) AndAlso k.Patient.JZDate.Date <= CDate(DateTo)) _
@@ -190,7 +190,7 @@ Public Class Service
     End Function
 
     ''' <summary>Every value in the user's uploaded range tables.</summary>
-    Shared Function RangeOf(ByVal user As String) As HashSet(Of String)
+    Private Shared Function RangeOf(ByVal user As String) As HashSet(Of String)
         Dim found As New HashSet(Of String)
         Dim f As String = Path.Combine(DataDir, "ranges", user & ".xml")
         If Not File.Exists(f) Then Return found
@@ -207,7 +207,7 @@ Public Class Service
     End Function
 
     ''' <summary>The user id or password as the client ciphers it, in plain text ("" when it does not decipher).</summary>
-    Shared Function Plain(ByVal ciphered As String) As String
+    Private Shared Function Plain(ByVal ciphered As String) As String
         Try
             Return ModGena.Decipher(ciphered, Key)
         Catch
@@ -215,23 +215,23 @@ Public Class Service
         End Try
     End Function
 
-    Shared Function Account(ByVal uid As String) As String()
+    Private Shared Function Account(ByVal uid As String) As String()
         Dim user As String = Plain(uid)
         Return ReadTable("accounts.txt").Find(Function(r) r(0) = user)
     End Function
 
     ''' <summary>Rows of a tab-separated table, without its "#" comment and header lines.</summary>
-    Shared Function ReadTable(ByVal name As String) As List(Of String())
+    Private Shared Function ReadTable(ByVal name As String) As List(Of String())
         Return File.ReadAllLines(Path.Combine(DataDir, name)).Where(Function(l) Not l.StartsWith("#")).Skip(1).Where(Function(l) l.Trim() <> "").Select(Function(l) l.Split(vbTab)).ToList()
     End Function
 
-    Shared Sub WriteTable(ByVal name As String, ByVal rows As List(Of String()))
+    Private Shared Sub WriteTable(ByVal name As String, ByVal rows As List(Of String()))
         Dim f As String = Path.Combine(DataDir, name)
         Dim lines() As String = File.ReadAllLines(f)
         File.WriteAllLines(f, lines.Take(lines.Count(Function(l) l.StartsWith("#")) + 1).Concat(rows.Select(Function(r) String.Join(vbTab, r))))
     End Sub
 
-    Shared Function ReadCases() As List(Of KeptCase)
+    Private Shared Function ReadCases() As List(Of KeptCase)
         Dim f As String = Path.Combine(DataDir, "cases.xml")
         If Not File.Exists(f) Then Return New List(Of KeptCase)
         Using s As Stream = File.OpenRead(f)
@@ -239,7 +239,7 @@ Public Class Service
         End Using
     End Function
 
-    Shared Sub WriteCases(ByVal cases As List(Of KeptCase))
+    Private Shared Sub WriteCases(ByVal cases As List(Of KeptCase))
         Using w As XmlWriter = XmlWriter.Create(Path.Combine(DataDir, "cases.xml"), New XmlWriterSettings With {.Indent = True})
             w.WriteComment(" Stand-in for the prescription service: the cases it keeps (GetPatientById, QueryPatients). ")
             Call New XmlSerializer(GetType(List(Of KeptCase))).Serialize(w, cases)
