@@ -1,4 +1,3 @@
-Imports System.Collections.Specialized
 Imports GartaTia
 
 ''' <summary>
@@ -6,11 +5,20 @@ Imports GartaTia
 ''' buttons, and the new report window with its restrictions and famous doctors.
 ''' </summary>
 Public Class ClientTests
-    ''' <summary>Sets an appSettings value as GartaTia.exe.config would hold it.</summary>
+    ''' <summary>
+    ''' Sets an appSettings value as the program reads it: Mono builds AppSettings afresh from its
+    ''' client configuration, which System.Web's configuration system may have replaced by then.
+    ''' </summary>
     Private Shared Sub SetAppSetting(ByVal key As String, ByVal value As String)
-        Dim settings As NameValueCollection = Configuration.ConfigurationManager.AppSettings
-        GetType(NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(settings, False, Nothing)
-        settings.Set(key, value)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
+        Configuration.ConfigurationManager.AppSettings.Get(key)
+        Dim field As Reflection.FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", flags)
+        Dim system As Object = field.GetValue(Nothing)
+        If system.GetType().GetProperty("Configuration", flags) Is Nothing Then
+            system = Activator.CreateInstance(field.FieldType.Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True)
+            field.SetValue(Nothing, system)
+        End If
+        CType(system.GetType().GetProperty("Configuration", flags).GetValue(system, Nothing), Configuration.Configuration).AppSettings.Settings(key).Value = value
     End Sub
 
     ''' <summary>Runs ModGena.Main in a style while answer drives the window it opens.</summary>

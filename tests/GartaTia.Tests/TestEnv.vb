@@ -30,13 +30,13 @@ Public Module TestEnv
     End Sub
 
     ''' <summary>
-    ''' Runs answer on the first visible open form of type T while the code under test waits in a
+    ''' Runs answer on the newest visible open form of type T while the code under test waits in a
     ''' modal loop (ShowDialog), then stops looking. Returns the timer so a test can stop it.
     ''' </summary>
     Public Function WhenDialog(Of T As Form)(ByVal answer As Action(Of T)) As Timer
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse()
                                     If TypeOf f Is T AndAlso f.Visible Then
                                         tm.Stop()
                                         answer(DirectCast(f, T))
