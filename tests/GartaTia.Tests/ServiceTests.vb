@@ -126,7 +126,7 @@ Public Class ServiceTests
         Assert.Equal({"王五"}, fm.lvBingl.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text))
         fm.lvBingl.Items(0).Selected = True
         WhenDialog(Of frmMsg)(Sub(m) m.BtnOk.PerformClick())
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fm.ToolBar2, {New ToolBarButtonClickEventArgs(fm.ToolBar2.Buttons(0))})
+        Raise(fm.ToolBar2, "OnButtonClick", New ToolBarButtonClickEventArgs(fm.ToolBar2.Buttons(0)))
         fm.BtnSearch.PerformClick()
         Assert.Equal({"王五" & BinglStatus.BinglFinished}, fm.lvBingl.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & i.SubItems(5).Text))
         Assert.StartsWith("酸枣仁 15g", New BinglDataAdapter(fm.lvBingl.Items(0).Tag.ToString()).GetChufang())
