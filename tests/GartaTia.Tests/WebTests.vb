@@ -109,17 +109,22 @@ Public Class WebTests
         ' 升级 starts liveupdate3 from the program folder (closed again here) and slides the notice away.
         w.Button1.PerformClick()
         Assert.True(w.Timer2.Enabled)
+        ' The child may not have run exec yet: its command line is looked for again for a while.
         Dim started As Integer = 0
-        For Each p As Process In Process.GetProcesses()
-            Dim cmd As String = ""
-            Try
-                cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
-            Catch ex As IOException
-            End Try
-            If cmd.Contains(Application.StartupPath) AndAlso cmd.Contains("liveupdate3.exe") Then
-                p.Kill()
-                started += 1
-            End If
+        For i As Integer = 1 To 100
+            For Each p As Process In Process.GetProcesses()
+                Dim cmd As String = ""
+                Try
+                    cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
+                Catch ex As IOException
+                End Try
+                If cmd.Contains(Application.StartupPath) AndAlso cmd.Contains("liveupdate3.exe") Then
+                    p.Kill()
+                    started += 1
+                End If
+            Next
+            If started > 0 Then Exit For
+            Threading.Thread.Sleep(100)
         Next
         Assert.Equal(1, started)
         w.Dispose()
