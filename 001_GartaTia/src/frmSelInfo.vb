@@ -100,8 +100,8 @@ Public Class frmSelInfo
             fmselzs.CaseItemLists.binglId = Me.BinglId
             fmselzs.CaseItemLists.DataBind()
             fmselzs.Gender = combSex.Text
-            fmselzs.Visible = True
             fmselzs.MdiParent = fmMain
+            fmselzs.Visible = True
             fmselzs.Show()
         End If
         Cursor.Current = Cursors.Default
@@ -403,8 +403,8 @@ Public Class frmSelInfo
     End Sub
 
     Private Sub btnRestrict_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRestrict.Click
-        fmRestrict.Visible = True
         fmRestrict.MdiParent = fmMain
+        fmRestrict.Visible = True
         fmRestrict.Show()
     End Sub
 

@@ -5,36 +5,6 @@ Imports GartaTia
 ''' buttons, and the new report window with its restrictions and famous doctors.
 ''' </summary>
 Public Class ClientTests
-    ''' <summary>
-    ''' Sets an appSettings value as the program reads it: Mono builds AppSettings afresh from its
-    ''' client configuration, which System.Web's configuration system may have replaced by then.
-    ''' </summary>
-    Private Shared Sub SetAppSetting(ByVal key As String, ByVal value As String)
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
-        Configuration.ConfigurationManager.AppSettings.Get(key)
-        Dim field As Reflection.FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", flags)
-        Dim system As Object = field.GetValue(Nothing)
-        If system.GetType().GetProperty("Configuration", flags) Is Nothing Then
-            system = Activator.CreateInstance(field.FieldType.Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True)
-            field.SetValue(Nothing, system)
-        End If
-        CType(system.GetType().GetProperty("Configuration", flags).GetValue(system, Nothing), Configuration.Configuration).AppSettings.Settings(key).Value = value
-    End Sub
-
-    ''' <summary>Runs ModGena.Main in a style while answer drives the window it opens.</summary>
-    Private Shared Sub RunMain(Of T As Form)(ByVal style As String, ByVal answer As Action(Of T))
-        UseSite()
-        SetAppSetting("FormStyleName", style)
-        Dim keep = cn, keepsvc = cfsv
-        WhenDialog(answer)
-        Try
-            ModGena.Main()
-        Finally
-            cn = keep
-            cfsv = keepsvc
-        End Try
-    End Sub
-
     <Fact>
     Public Sub StartsInEachStyleAndRefusesAnUnknownOne()
         Dim keptOpen As Boolean
@@ -66,19 +36,6 @@ Public Class ClientTests
                                     End Sub)
         Assert.Equal("配置文件错误", shown)
     End Sub
-
-    ''' <summary>A new report window in a main window, as 新建报告 opens it for a logged-on user.</summary>
-    Private Shared Function NewReport(ByVal style As AppNames) As frmSelInfo
-        UseStyle(style)
-        curUserID = "demo"
-        Dim main As Form = If(style = AppNames.westmedicine, CType(New frmMainW, Form), New frmMainC)
-        UseStyle(style)
-        UseSite()
-        fmMain = main
-        main.Show()
-        Raise(main.Controls.Find("PicNew", True)(0), "OnClick")
-        Return fmMain.current_frmSelInfo
-    End Function
 
     <Fact>
     Public Sub NewReportChecksThePatientFormThenSaves()
@@ -135,6 +92,14 @@ Public Class ClientTests
         Assert.True(r.lstGuoMin.Visible)
         r.lstGuoMin.SelectedIndex = 0
         Raise(r.lstGuoMin, "OnClick")
+        ' The screen shows the chosen drug's list in front: its white, not the form's colour through Panel1.
+        Application.DoEvents()
+        Using shot As New Bitmap(1, 1)
+            Using g As Graphics = Graphics.FromImage(shot)
+                g.CopyFromScreen(r.WmItemList1.PointToScreen(New Point(r.WmItemList1.Width - 5, r.WmItemList1.Height - 5)), Point.Empty, shot.Size)
+            End Using
+            Assert.Equal(SystemColors.Window.ToArgb(), shot.GetPixel(0, 0).ToArgb())
+        End Using
         r.rb2.Checked = True
         r.cb1.Checked = True
         Raise(r.btnOk, "OnClick")

@@ -137,20 +137,41 @@ Public Class DataTests
         fm.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Opens 备份 from the main window of ModGena.Main as the user does, clicks button there with work
+    ''' chosen in the folder dialog and the close confirmation accepted, then closes the main window.
+    ''' Returns whether the backup window had closed.
+    ''' </summary>
+    Private Shared Function ClickInRecover(ByVal work As String, ByVal button As String) As Boolean
+        Dim closed As Boolean
+        RunMain(Of frmMainC)("standard", Sub(main)
+                                             AppResPath = Path.Combine(work, "standard")
+                                             Dim confirm As Timer = Nothing
+                                             WhenDialog(Of frmRecover)(Sub(r)
+                                                                           r.FolderBrowserDialog1.SelectedPath = work
+                                                                           AnswerOkThenCloseMessage()
+                                                                           confirm = WhenDialog(Of frmMsg)(Sub(m) m.BtnOk.PerformClick())
+                                                                           Raise(r.Controls(button), "OnClick")
+                                                                           closed = Not r.Visible
+                                                                           If Not closed Then r.Dispose()
+                                                                       End Sub)
+                                             Raise(main.PictureBox3, "OnClick")
+                                             confirm.Stop()
+                                             main.Dispose()
+                                         End Sub)
+        Return closed
+    End Function
+
     <Fact>
     Public Sub BackupAndRestoreTheCaseDatabase()
         UseStyle(AppNames.standard)
         Dim work As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests.backup." & Guid.NewGuid().ToString("N"))
-        AppResPath = Path.Combine(work, "standard")
-        Directory.CreateDirectory(AppResPath)
-        File.WriteAllText(Path.Combine(AppResPath, "price.xml"), "<price/>")
+        Directory.CreateDirectory(Path.Combine(work, "standard"))
+        File.WriteAllText(Path.Combine(work, "standard", "price.xml"), "<price/>")
         Dim live As String = Path.Combine(Application.StartupPath, "bingl.db")
         Dim kept() As Byte = File.ReadAllBytes(live)
         Try
-            Dim fm As New frmRecover
-            fm.FolderBrowserDialog1.SelectedPath = work
-            AnswerOkThenCloseMessage()
-            Raise(fm.Button1, "OnClick")
+            Assert.True(ClickInRecover(work, "Button1"))
             Dim backup As String = Path.Combine(work, "华康数据备份")
             Assert.Equal(kept, File.ReadAllBytes(Path.Combine(backup, "bingl.db")))
             Assert.Equal("<price/>", File.ReadAllText(Path.Combine(backup, "price.xml")))
@@ -159,13 +180,10 @@ Public Class DataTests
             Call New BinglDataAdapter().SaveBaseInfo(NewPatient())
             cn.Close()
             File.Copy(cn.DataSource, Path.Combine(backup, "bingl.db"), True)
-            File.Delete(Path.Combine(AppResPath, "price.xml"))
-            fm = New frmRecover
-            fm.FolderBrowserDialog1.SelectedPath = work
-            AnswerOkThenCloseMessage()
-            Raise(fm.Button2, "OnClick")
+            File.Delete(Path.Combine(work, "standard", "price.xml"))
+            Assert.True(ClickInRecover(work, "Button2"))
             Assert.Equal(File.ReadAllBytes(cn.DataSource), File.ReadAllBytes(live))
-            Assert.True(File.Exists(Path.Combine(AppResPath, "price.xml")))
+            Assert.True(File.Exists(Path.Combine(work, "standard", "price.xml")))
         Finally
             File.WriteAllBytes(live, kept)
             Directory.Delete(work, True)

@@ -7,21 +7,26 @@ Imports GartaTia
 ''' KeyItem (level 2) and EmergencyItem (level 1) come from db\bingl.sql.
 ''' </summary>
 Public Class SymptomTests
-    ''' <summary>A saved patient, and frmselzs opened on it as frmSelInfo.cmdSelectModel_Click opens it.</summary>
-    Private Shared Function OpenCollector(ByRef id As String) As frmselzs
-        id = New BinglDataAdapter().SaveBaseInfo(New oblavik.PatientInfo With {.BinglCode = "B9", .FullName = "张三",
-            .Gender = "男", .Wet = 60, .Birthday = #1980-05-06#, .BornAddr = "北京", .Address = "北京市", .Postcode = "100010",
-            .Telephone = "", .body_mainzs = "", .body_nextzs = "", .jjz = "", .filter = "", .DrName = "", .JZDate = Now})
-        Dim z As New frmselzs With {.IsSureColsed = False, .binglId = id, .Gender = "男"}
-        z.CaseItemLists.binglId = id
-        z.CaseItemLists.DataBind()
-        z.Show()
-        Return z
+    ''' <summary>
+    ''' frmselzs as 点击此处采集疾病信息 (frmSelInfo.cmdSelectModel_Click) opens it from a new report of
+    ''' the style, on the patient saved there.
+    ''' </summary>
+    Private Shared Function OpenCollector(ByVal style As AppNames, ByRef id As String) As frmselzs
+        Dim fm As frmSelInfo = NewReport(style)
+        fm.txtName.Text = "张三" : fm.txtbornin.Text = "北京" : fm.txtAddr.Text = "北京市" : fm.txtPostcode.Text = "100010"
+        Raise(fm.cmdSelectModel, "OnClick")
+        id = fm.BinglId
+        Return fm.fmselzs
+    End Function
+
+    ''' <summary>The body-part picker the user sees: the front one in Panel1.</summary>
+    Private Shared Function FrontParts(ByVal z As frmselzs) As RadioButtonEx
+        Return z.Panel1.Controls.OfType(Of RadioButtonEx).First()
     End Function
 
     ''' <summary>Clicks a body part's button, then the tree, as a user does.</summary>
     Private Shared Sub PickPart(ByVal z As frmselzs, ByVal part As String)
-        Dim b As Button = z.RadioButtonEx.Controls.OfType(Of Button).First(Function(x) x.Text = part)
+        Dim b As Button = FrontParts(z).Controls.OfType(Of Button).First(Function(x) x.Text = part)
         b.Focus()
         b.PerformClick()
         z.TreeView1.Focus()
@@ -68,15 +73,11 @@ Public Class SymptomTests
 
     <Fact>
     Public Sub StandardCollectsByPartTreeAndSearchOrderedByLevel()
-        ' frmMainC opens bingl.db as cn in its constructor; UseStyle then puts a fresh one there.
-        If cn IsNot Nothing Then cn.Close()
-        fmMain = New frmMainC
         StartService()
-        UseStyle(AppNames.standard)
         Dim id As String = Nothing
-        Dim z As frmselzs = OpenCollector(id)
+        Dim z As frmselzs = OpenCollector(AppNames.standard, id)
         Assert.Equal("舌质", z.TreeView1.Nodes(0).Text)
-        Dim parts As String() = z.RadioButtonEx.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
+        Dim parts As String() = FrontParts(z).Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
         Assert.Contains("男科", parts)
         Assert.DoesNotContain("妇科", parts)
 
@@ -110,15 +111,10 @@ Public Class SymptomTests
     <Fact>
     Public Sub WesternSearchesTheDatabaseListAndSplitsAtTheSeriousOnes()
         StartService()
-        UseStyle(AppNames.westmedicine)
-        ' As ModGena.Main loads it for westmedicine.
-        dsSource = New DataSet
-        Dim oledb As Func(Of String, Object(), Object) = Function(t, args) Activator.CreateInstance(GetType(ModGena).Assembly.GetType("System.Data.OleDb." & t), args)
-        Dim c As Object = oledb("OleDbConnection", {"Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & AppResPath & "\AreaQ.db"})
-        c.Open()
-        oledb("OleDbDataAdapter", {oledb("OleDbCommand", {"select * from MenuItem", c})}).Fill(dsSource.Tables.Add("MenuItem"))
+        ' ModGena.Main loads the westmedicine symptom list.
+        RunMain(Of frmMainW)("westmedicine", Sub(f) f.Dispose())
         Dim id As String = Nothing
-        Dim z As frmselzs = OpenCollector(id)
+        Dim z As frmselzs = OpenCollector(AppNames.westmedicine, id)
         Assert.Equal(1, z.TabControl1.TabCount)
         Assert.Equal({"头痛", "腹痛", "胸痛"}.OrderBy(Function(s) s), Search(z, "痛", "胸痛", "头痛"))
         Search(z, "泻", "腹泻")
@@ -131,9 +127,8 @@ Public Class SymptomTests
     <Fact>
     Public Sub ChineseMedicineSearchesAndSavesTheCaseInLevelOrder()
         StartService()
-        UseStyle(AppNames.chinesemedicine)
         Dim id As String = Nothing
-        Dim z As frmselzs = OpenCollector(id)
+        Dim z As frmselzs = OpenCollector(AppNames.chinesemedicine, id)
         OpenSearchTab(z)
         Search(z, "悸", "心悸")
         Search(z, "发热", "发热")

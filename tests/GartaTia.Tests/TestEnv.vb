@@ -6,6 +6,15 @@ Imports GartaTia
 Public Module TestEnv
     Private pristineDb As String
 
+    Private unhandled As Exception
+    ''' <summary>
+    ''' An exception that a window's event leaves unhandled is kept for Raise to throw, instead of
+    ''' Mono's modal error dialog that would wait for ever.
+    ''' </summary>
+    Sub New()
+        AddHandler Application.ThreadException, Sub(s, e) unhandled = e.Exception
+    End Sub
+
     ''' <summary>
     ''' Puts the program in a style as ModGena.Main does (formstyle, AppResPath in the program
     ''' folder) and points cn, open, at a fresh bingl.db made from the shipped db\bingl.sql.
@@ -48,10 +57,58 @@ Public Module TestEnv
         Return tm
     End Function
 
-    ''' <summary>Raises a control's event as the user's action does, through its protected On... method.</summary>
+    ''' <summary>
+    ''' Raises a control's event as the user's action does, through its protected On... method; what
+    ''' the program leaves unhandled meanwhile is thrown.
+    ''' </summary>
     Public Sub Raise(ByVal c As Control, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
+        unhandled = Nothing
         c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {If(e, EventArgs.Empty)})
+        If unhandled IsNot Nothing Then Throw New InvalidOperationException("left unhandled by " & name, unhandled)
     End Sub
+
+    ''' <summary>
+    ''' Sets an appSettings value as the program reads it: Mono builds AppSettings afresh from its
+    ''' client configuration, which System.Web's configuration system may have replaced by then.
+    ''' </summary>
+    Public Sub SetAppSetting(ByVal key As String, ByVal value As String)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
+        Configuration.ConfigurationManager.AppSettings.Get(key)
+        Dim field As Reflection.FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", flags)
+        Dim system As Object = field.GetValue(Nothing)
+        If system.GetType().GetProperty("Configuration", flags) Is Nothing Then
+            system = Activator.CreateInstance(field.FieldType.Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True)
+            field.SetValue(Nothing, system)
+        End If
+        CType(system.GetType().GetProperty("Configuration", flags).GetValue(system, Nothing), Configuration.Configuration).AppSettings.Settings(key).Value = value
+    End Sub
+
+    ''' <summary>Runs ModGena.Main in a style while answer drives the window it opens.</summary>
+    Public Sub RunMain(Of T As Form)(ByVal style As String, ByVal answer As Action(Of T))
+        UseSite()
+        SetAppSetting("FormStyleName", style)
+        Dim keep = cn, keepsvc = cfsv
+        WhenDialog(answer)
+        Try
+            ModGena.Main()
+        Finally
+            cn = keep
+            cfsv = keepsvc
+        End Try
+    End Sub
+
+    ''' <summary>A new report window in a main window, as 新建报告 opens it for a logged-on user.</summary>
+    Friend Function NewReport(ByVal style As AppNames) As frmSelInfo
+        UseStyle(style)
+        curUserID = "demo"
+        Dim main As Form = If(style = AppNames.westmedicine, CType(New frmMainW, Form), New frmMainC)
+        UseStyle(style)
+        UseSite()
+        fmMain = main
+        main.Show()
+        Raise(main.Controls.Find("PicNew", True)(0), "OnClick")
+        Return fmMain.current_frmSelInfo
+    End Function
 
     Private siteServer As Process
     ''' <summary>
