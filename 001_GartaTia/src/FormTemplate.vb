@@ -39,7 +39,7 @@ Public Class FormTemplate
 
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
         If IsSureColsed AndAlso Not e.Cancel Then
-            If Not CFMsgBox("确认要关闭“" & Me.Text & "”吗？", MessageBoxButtons.OKCancel) Then
+            If Not CFMsgBox("确认要关闭" & ChrW(&H201C) & Me.Text & ChrW(&H201D) & "吗？", MessageBoxButtons.OKCancel) Then
                 e.Cancel = True
                 Return
             End If

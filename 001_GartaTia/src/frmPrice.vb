@@ -98,8 +98,17 @@ Public Class frmPrice
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono's grid refuses a value the price column can't hold when it commits, before CellValidating.
+    ''' </summary>
+    Private Sub dgPrice_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgPrice.DataError
+        labState.Text = "请输入数字价格"
+    End Sub
+
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
         labState.Text = ""
+        ' A price still in edit that the grid refuses keeps its message, and nothing is saved.
+        If Not dgPrice.EndEdit() Then Exit Sub
         saver.SaveData()
     End Sub
 

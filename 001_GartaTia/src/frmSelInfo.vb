@@ -163,8 +163,9 @@ Public Class frmSelInfo
         pi.UserId = mPatient.UserId
         pi.DrName = mPatient.DrName
         pi.PWJJ = mPatient.PWJJ
-        pi.level1 = mPatient.level1
-        pi.level2 = mPatient.level2
+        ' The levels the two sliders show, moved or not.
+        pi.level1 = TrackBar1.Value
+        pi.level2 = TrackBar2.Value
         pi.jjz = mPatient.jjz
         pi.filter = mPatient.filter
         cfdata.patient = pi

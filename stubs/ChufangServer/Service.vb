@@ -70,16 +70,18 @@ Public Class Service
         If pi.Error IsNot Nothing Then Return pi
         Dim allowed As HashSet(Of String) = Nothing
         If western AndAlso rangex IsNot Nothing AndAlso rangex.StartsWith("3") Then allowed = RangeOf(user)
+        ' The allergy drugs of the request's filter ("name,id;" each): no item of theirs is given.
+        Dim refused() As String = If(pi.filter, "").Split(";"c).Select(Function(f) f.Split(","c)(0).Trim()).Where(Function(f) f <> "").ToArray()
         Dim zs As List(Of String) = Symptoms(pi)
         Dim items, names, bianz, codes, diseases As New List(Of String)
         For Each s As String In zs
             For Each h() As String In ReadTable("herbs.txt").FindAll(Function(r) r(0) = s)
                 If Not bianz.Contains(h(1)) Then bianz.Add(h(1))
-                If Not western Then AddItems(h(2), items, names, pi.WeiShu, allowed)
+                If Not western Then AddItems(h(2), items, names, pi.WeiShu, allowed, refused)
             Next
             For Each d() As String In If(western, ReadTable("drugs.txt").FindAll(Function(r) r(0) = s), New List(Of String()))
                 If Not codes.Contains(d(1)) Then codes.Add(d(1)) : diseases.Add(d(2))
-                AddItems(d(3), items, names, pi.WeiShu, allowed)
+                AddItems(d(3), items, names, pi.WeiShu, allowed, refused)
             Next
         Next
         If items.Count = 0 Then
@@ -104,10 +106,10 @@ Public Class Service
         Return (pi.body_mainzs & "," & pi.body_nextzs).Split(Seps, StringSplitOptions.RemoveEmptyEntries).ToList()
     End Function
 
-    Private Shared Sub AddItems(ByVal list As String, ByVal items As List(Of String), ByVal names As List(Of String), ByVal most As Decimal, ByVal allowed As HashSet(Of String))
+    Private Shared Sub AddItems(ByVal list As String, ByVal items As List(Of String), ByVal names As List(Of String), ByVal most As Decimal, ByVal allowed As HashSet(Of String), ByVal refused() As String)
         For Each item As String In list.Split("，"c)
             Dim name As String = item.Trim().Split(" "c)(0)
-            If (most <= 0 OrElse items.Count < most) AndAlso Not names.Contains(name) AndAlso (allowed Is Nothing OrElse allowed.Contains(name)) Then
+            If (most <= 0 OrElse items.Count < most) AndAlso Not names.Contains(name) AndAlso (allowed Is Nothing OrElse allowed.Contains(name)) AndAlso Not refused.Any(Function(f) name.Contains(f)) Then
                 items.Add(item.Trim())
                 names.Add(name)
             End If

@@ -78,7 +78,8 @@ Public Class ClientTests
     End Sub
 
     <Fact>
-    Public Sub WesternRestrictionsAreKeptWithTheCase()
+    Public Sub WesternRestrictionsAreKeptWithTheCaseAndSent()
+        Dim cases As String = Path.Combine(StartService(), "cases.xml")
         RunMain(Of frmMainW)("westmedicine", Sub(f) f.Dispose())
         Dim fm As frmSelInfo = NewReport(AppNames.westmedicine)
         fm.txtName.Text = "赵六" : fm.txtbornin.Text = "天津" : fm.txtAddr.Text = "天津市" : fm.txtPostcode.Text = "300000"
@@ -87,8 +88,8 @@ Public Class ClientTests
         r.chk2.Checked = True
         r.chk4.Checked = True
         r.chk2.Checked = False
-        Dim drug As String = dsMedicine.Tables(0).Rows(0)("Name").ToString()
-        r.txtGuoMin.Text = drug.Substring(0, 1)
+        Dim drug As String = "阿莫西林"
+        r.txtGuoMin.Text = drug.Substring(0, 2)
         Assert.True(r.lstGuoMin.Visible)
         r.lstGuoMin.SelectedIndex = 0
         Raise(r.lstGuoMin, "OnClick")
@@ -109,6 +110,21 @@ Public Class ClientTests
         Dim saved As oblavik.PatientInfo = New BinglDataAdapter(fm.BinglId).GetPatient()
         Assert.Equal(",过敏体质,", saved.jjz)
         Assert.Contains(drug, saved.filter)
+
+        ' 生成报告 with the range 全部 sends the allergy drug and the levels the sliders show; the
+        ' prescription leaves the drug out.
+        Raise(fm.btnRestrict, "OnClick")
+        r.rb1.Checked = True
+        Raise(r.btnOk, "OnClick")
+        fm.txtmainz.Text = "咽痛"
+        Raise(fm.cmdSubmit, "OnClick")
+        Dim until As Date = Now.AddSeconds(10)
+        Do While Not fm.cmdSubmit.Enabled AndAlso Now < until
+            Application.DoEvents()
+        Loop
+        Assert.Equal("西地碘含片 0.0015g", New BinglDataAdapter(fm.BinglId).GetChufang())
+        Dim sent As XElement = XDocument.Load(cases).Descendants("Patient").Last()
+        Assert.Equal({"2", "2"}, sent.Elements().Where(Function(x) x.Name.LocalName Like "level[12]").Select(Function(x) x.Value))
     End Sub
 
     <Fact>

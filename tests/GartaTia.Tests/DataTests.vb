@@ -140,26 +140,31 @@ Public Class DataTests
     ''' <summary>
     ''' Opens 备份 from the main window of ModGena.Main as the user does, clicks button there with work
     ''' chosen in the folder dialog and the close confirmation accepted, then closes the main window.
-    ''' Returns whether the backup window had closed.
+    ''' Returns the confirmation asked, once the backup window has closed; Nothing while it stays open.
     ''' </summary>
-    Private Shared Function ClickInRecover(ByVal work As String, ByVal button As String) As Boolean
-        Dim closed As Boolean
+    Private Shared Function ClickInRecover(ByVal work As String, ByVal button As String) As String
+        Dim asked As String = Nothing
         RunMain(Of frmMainC)("standard", Sub(main)
                                              AppResPath = Path.Combine(work, "standard")
                                              Dim confirm As Timer = Nothing
                                              WhenDialog(Of frmRecover)(Sub(r)
                                                                            r.FolderBrowserDialog1.SelectedPath = work
                                                                            AnswerOkThenCloseMessage()
-                                                                           confirm = WhenDialog(Of frmMsg)(Sub(m) m.BtnOk.PerformClick())
+                                                                           confirm = WhenDialog(Of frmMsg)(Sub(m)
+                                                                                                           asked = m.labMsg.Text
+                                                                                                           m.BtnOk.PerformClick()
+                                                                                                       End Sub)
                                                                            Raise(r.Controls(button), "OnClick")
-                                                                           closed = Not r.Visible
-                                                                           If Not closed Then r.Dispose()
+                                                                           If r.Visible Then
+                                                                               asked = Nothing
+                                                                               r.Dispose()
+                                                                           End If
                                                                        End Sub)
                                              Raise(main.PictureBox3, "OnClick")
                                              confirm.Stop()
                                              main.Dispose()
                                          End Sub)
-        Return closed
+        Return asked
     End Function
 
     <Fact>
@@ -171,7 +176,8 @@ Public Class DataTests
         Dim live As String = Path.Combine(Application.StartupPath, "bingl.db")
         Dim kept() As Byte = File.ReadAllBytes(live)
         Try
-            Assert.True(ClickInRecover(work, "Button1"))
+            Dim confirmation As String = "确认要关闭" & ChrW(&H201C) & "数据备份" & ChrW(&H201D) & "吗？"
+            Assert.Equal(confirmation, ClickInRecover(work, "Button1"))
             Dim backup As String = Path.Combine(work, "华康数据备份")
             Assert.Equal(kept, File.ReadAllBytes(Path.Combine(backup, "bingl.db")))
             Assert.Equal("<price/>", File.ReadAllText(Path.Combine(backup, "price.xml")))
@@ -181,7 +187,7 @@ Public Class DataTests
             cn.Close()
             File.Copy(cn.DataSource, Path.Combine(backup, "bingl.db"), True)
             File.Delete(Path.Combine(work, "standard", "price.xml"))
-            Assert.True(ClickInRecover(work, "Button2"))
+            Assert.Equal(confirmation, ClickInRecover(work, "Button2"))
             Assert.Equal(File.ReadAllBytes(cn.DataSource), File.ReadAllBytes(live))
             Assert.True(File.Exists(Path.Combine(work, "standard", "price.xml")))
         Finally

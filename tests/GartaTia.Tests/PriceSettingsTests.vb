@@ -23,7 +23,15 @@ Public Class PriceSettingsTests
             cn = keep
             Dim fm As frmPrice = OpenPrice(main, main.PicAstant)
             Assert.Equal("第 1/2 页", fm.labPage.Text)
-            fm.dgPrice.Rows(0).Cells(2).Value = 0.07D
+            ' A price that is not a number stays in edit with the message, and 保存 saves nothing.
+            fm.dgPrice.CurrentCell = fm.dgPrice.Rows(0).Cells(2)
+            fm.dgPrice.BeginEdit(True)
+            fm.dgPrice.EditingControl.Text = "abc"
+            fm.BtnSave.PerformClick()
+            Assert.Equal("请输入数字价格", fm.labState.Text)
+            Assert.True(fm.dgPrice.IsCurrentCellInEditMode)
+            Assert.Equal(original, IO.File.ReadAllBytes(file))
+            fm.dgPrice.EditingControl.Text = "0.07"
             fm.BtnNext.PerformClick()
             Assert.Equal("第 2/2 页", fm.labPage.Text)
             Assert.Equal("半夏", fm.dgPrice.Rows(0).Cells(1).Value)

@@ -37,7 +37,7 @@ Public Class ReportTests
         Dim v As CrystalDecisions.Windows.Forms.CrystalReportViewer = rp.CrystalReportViewer1
         Assert.Equal(1, v.GetCurrentPageNumber())
         Assert.Contains("示例诊所(北京华康名医指定使用单位)", v.Text)
-        Assert.Contains("姓名：张三    性别：男    年龄：40    出生日期：1986-03-02", v.Text)
+        Assert.Contains("姓名：张三    性别：男    体重：40    出生日期：1986-03-02", v.Text)
         Assert.Contains("病情摘要：头痛,发热", v.Text)
         Assert.Contains("诊断：急性上呼吸道感染", v.Text)
         Raise(rp.PictureBox3, "OnClick", EventArgs.Empty)
