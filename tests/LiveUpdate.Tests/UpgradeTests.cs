@@ -54,9 +54,9 @@ public class UpgradeTests : IDisposable
     [Fact]
     public void AsksBeforeClosingTheClientThenDownloadsTheListedFilesIntoTheProgramFolder()
     {
-        string fake = Path.Combine(Path.GetTempPath(), "GartaTia");
-        File.Copy("/bin/sleep", fake, true);
-        var client = Process.Start(new ProcessStartInfo(fake, "60") { UseShellExecute = false });
+        // A running client, as Mono runs it: a mono process whose command line names GartaTia.exe.
+        var client = Process.Start(new ProcessStartInfo("mono", "GartaTia.exe") { UseShellExecute = false, WorkingDirectory = Bin });
+        for (int i = 0; i < 100 && !File.ReadAllText("/proc/" + client.Id + "/cmdline").Contains("GartaTia.exe"); i++) Thread.Sleep(50);
         File.Delete(Path.Combine(Bin, "ReadMe.txt"));
         var f = new frmLiveUpdate();
         f.Show();
