@@ -123,6 +123,13 @@ Public Class ClientTests
             Application.DoEvents()
         Loop
         Assert.Equal("西地碘含片 0.0015g", New BinglDataAdapter(fm.BinglId).GetChufang())
+        ' The wait panel gives way to the report, which opens on the next tick of Timer1.
+        until = Now.AddSeconds(10)
+        Do While fm.Panel1.Visible AndAlso Now < until
+            Application.DoEvents()
+        Loop
+        Assert.False(fm.Panel1.Visible)
+        fmMain.fmReport.Dispose()
         Dim sent As XElement = XDocument.Load(cases).Descendants("Patient").Last()
         Assert.Equal({"2", "2"}, sent.Elements().Where(Function(x) x.Name.LocalName Like "level[12]").Select(Function(x) x.Value))
     End Sub
