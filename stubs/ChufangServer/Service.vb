@@ -70,8 +70,8 @@ Public Class Service
         If pi.Error IsNot Nothing Then Return pi
         Dim allowed As HashSet(Of String) = Nothing
         If western AndAlso rangex IsNot Nothing AndAlso rangex.StartsWith("3") Then allowed = RangeOf(user)
-        ' The allergy drugs of the request's filter ("name,id;" each): no item of theirs is given.
-        Dim refused() As String = If(pi.filter, "").Split(";"c).Select(Function(f) f.Split(","c)(0).Trim()).Where(Function(f) f <> "").ToArray()
+        ' The allergy drugs of the request's filter (the client's "name,id;" pairs): no item of theirs is given.
+        Dim refused() As String = ModGena.ConvertToKeyPairs(If(pi.filter, "")).Cast(Of keypair)().Select(Function(k) k.key).ToArray()
         Dim zs As List(Of String) = Symptoms(pi)
         Dim items, names, bianz, codes, diseases As New List(Of String)
         For Each s As String In zs

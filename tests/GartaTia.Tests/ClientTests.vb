@@ -118,16 +118,9 @@ Public Class ClientTests
         Raise(r.btnOk, "OnClick")
         fm.txtmainz.Text = "咽痛"
         Raise(fm.cmdSubmit, "OnClick")
-        Dim until As Date = Now.AddSeconds(10)
-        Do While Not fm.cmdSubmit.Enabled AndAlso Now < until
-            Application.DoEvents()
-        Loop
+        ' The wait panel gives way to the report, which opens on a tick of Timer1 once it is stored.
+        PumpUntil(Function() Not fm.Panel1.Visible)
         Assert.Equal("西地碘含片 0.0015g", New BinglDataAdapter(fm.BinglId).GetChufang())
-        ' The wait panel gives way to the report, which opens on the next tick of Timer1.
-        until = Now.AddSeconds(10)
-        Do While fm.Panel1.Visible AndAlso Now < until
-            Application.DoEvents()
-        Loop
         Assert.False(fm.Panel1.Visible)
         fmMain.fmReport.Dispose()
         Dim sent As XElement = XDocument.Load(cases).Descendants("Patient").Last()

@@ -103,10 +103,7 @@ Public Class ServiceTests
         Dim fm As New frmSelInfo(id) With {.IsSureColsed = False}
         fm.Show()
         fm.cmdSubmit.PerformClick()
-        Dim until As Date = Now.AddSeconds(10)
-        Do While Not fm.cmdSubmit.Enabled AndAlso Now < until
-            Application.DoEvents()
-        Loop
+        PumpUntil(Function() fm.cmdSubmit.Enabled)
         Assert.Equal("余额不足：余额 5 元，本次需 30 元", fm.Label10.Text)
         Assert.True(fm.Panel1.Visible)
         Assert.Equal(CStr(BinglStatus.BinglUnfinished), New BinglDataAdapter(id).GetStatus())

@@ -67,6 +67,14 @@ Public Module TestEnv
         If unhandled IsNot Nothing Then Throw New InvalidOperationException("left unhandled by " & name, unhandled)
     End Sub
 
+    ''' <summary>Lets the program's windows and timers run until done holds, 10 seconds at most.</summary>
+    Public Sub PumpUntil(ByVal done As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(10)
+        Do Until done() OrElse Now > until
+            Application.DoEvents()
+        Loop
+    End Sub
+
     ''' <summary>
     ''' Sets an appSettings value as the program reads it: Mono builds AppSettings afresh from its
     ''' client configuration, which System.Web's configuration system may have replaced by then.
