@@ -541,6 +541,15 @@ L0:
                 ds = cfsv.GetAccompany(Me._zs)
         End Select
         If ds Is Nothing Then Exit Sub
+        Try
+            Me.BeginInvoke(New Action(Of DataSet)(AddressOf fillwith), ds)
+        Catch ex As InvalidOperationException
+            ' The collector has been closed while the list was loading.
+        End Try
+    End Sub
+
+    ''' <summary>Fills ListWith on the form's own thread, which Mono does not switch to by itself.</summary>
+    Private Sub fillwith(ByVal ds As DataSet)
         Me.ListWith.Items.Clear()
         Dim dr As DataRow
 

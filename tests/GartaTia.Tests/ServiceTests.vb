@@ -45,23 +45,18 @@ Public Class ServiceTests
     <Fact>
     Public Sub AccompanyingSymptomsFollowTheCollectedOnes()
         StartService()
-        Dim fm As New frmselzs
-        formstyle = AppNames.standard
+        Dim id As String = Nothing
+        Dim fm As frmselzs = SymptomTests.OpenCollector(AppNames.standard, id)
         fm.CaseItemLists.Add("头痛")
         Assert.Equal({"头晕", "恶心", "失眠"}, ListedWith(fm, "头晕"))
-        formstyle = AppNames.westmedicine
-        fm.CaseItemLists.Add("恶心")
-        Assert.Equal({"呕吐", "颈项强痛"}, ListedWith(fm, "呕吐"))
-        formstyle = AppNames.standard
+        fm = SymptomTests.OpenCollector(AppNames.westmedicine, id)
+        fm.CaseItemLists.Add("头痛")
+        Assert.Equal({"恶心", "呕吐", "颈项强痛"}, ListedWith(fm, "恶心"))
     End Sub
 
-    ''' <summary>ListWith once the loading thread has refilled it, starting with first.</summary>
+    ''' <summary>ListWith once the form's thread has refilled it, starting with first.</summary>
     Private Shared Function ListedWith(ByVal fm As frmselzs, ByVal first As String) As String()
-        Dim until As Date = Now.AddSeconds(10)
-        Do While (fm.ListWith.Items.Count = 0 OrElse fm.ListWith.Items(0).ToString() <> first) AndAlso Now < until
-            Threading.Thread.Sleep(50)
-        Loop
-        Threading.Thread.Sleep(200)
+        PumpUntil(Function() fm.ListWith.Items.Count > 0 AndAlso fm.ListWith.Items(0).ToString() = first)
         Return fm.ListWith.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
     End Function
 

@@ -11,7 +11,7 @@ Public Class SymptomTests
     ''' frmselzs as 点击此处采集疾病信息 (frmSelInfo.cmdSelectModel_Click) opens it from a new report of
     ''' the style, on the patient saved there.
     ''' </summary>
-    Private Shared Function OpenCollector(ByVal style As AppNames, ByRef id As String) As frmselzs
+    Friend Shared Function OpenCollector(ByVal style As AppNames, ByRef id As String) As frmselzs
         Dim fm As frmSelInfo = NewReport(style)
         fm.txtName.Text = "张三" : fm.txtbornin.Text = "北京" : fm.txtAddr.Text = "北京市" : fm.txtPostcode.Text = "100010"
         Raise(fm.cmdSelectModel, "OnClick")
