@@ -52,10 +52,7 @@ Public Class SymptomTests
     Private Shared Sub OpenSearchTab(ByVal z As frmselzs)
         z.TabControl1.SelectedIndex = 1
         Dim loaded As FieldInfo = GetType(frmselzs).GetField("IsLoad", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim until As Date = Now.AddSeconds(10)
-        Do Until CBool(loaded.GetValue(z)) OrElse Now > until
-            Threading.Thread.Sleep(20)
-        Loop
+        PumpUntil(Function() CBool(loaded.GetValue(z)))
     End Sub
 
     ''' <summary>Ticks the named nodes in the modal dlgSelecter that click opens, then closes it.</summary>
