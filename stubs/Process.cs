@@ -1,9 +1,9 @@
 // Stand-in for Windows' lookup of a program's processes by name, off Windows: Mono runs every
 // managed program as mono (mono-sgen), so GetProcessesByName also finds a process that runs the
-// assembly of that name (name.exe on its command line in /proc/<id>/cmdline). The processes, Kill
-// and Start are System's own Process. Compiled into liveupdate3 only where the OS is not Windows;
-// only the members liveupdate3 calls. Internal, so assemblies that reference liveupdate3 (the
-// tests) see System's Process alone.
+// assembly of that name (name.exe on its command line in /proc/<id>/cmdline). The processes, Kill,
+// WaitForExit and Start are System's own Process. Compiled into liveupdate3 only where the OS is
+// not Windows; only the members liveupdate3 calls. Internal, so assemblies that reference
+// liveupdate3 (the tests) see System's Process alone.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -55,6 +55,11 @@ namespace System.Diagnostics
 		public void Kill()
 		{
 			Real.GetMethod("Kill", Type.EmptyTypes).Invoke(real, null);
+		}
+
+		public void WaitForExit()
+		{
+			Real.GetMethod("WaitForExit", Type.EmptyTypes).Invoke(real, null);
 		}
 
 		public static Process Start(ProcessStartInfo startInfo)

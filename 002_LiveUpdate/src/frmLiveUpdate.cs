@@ -42,6 +42,9 @@ namespace LiveUpdate
 		{
 			if( disposing )
 			{
+				//关闭窗体就停止还在进行的升级，如同“取消”
+				if(td != null)
+					td.Abort();
 				if (components != null) 
 				{
 					components.Dispose();
@@ -143,19 +146,22 @@ namespace LiveUpdate
 			Application.Run(new frmLiveUpdate());
 		}
 
-		//更新
+		//更新（在线程td中运行，窗体、控件和提示框都经Invoke放到界面线程中）
 		private void Updating()
 		{
 			XmlNodeList xnlist = xf.SelectNodes("UpdateFileList/filelist");
-			lab3.Enabled=true;
-			lab3.Text+="         准备下载......";
-			this.Update();
+			this.Invoke(new MethodInvoker(delegate
+			{
+				lab3.Enabled=true;
+				lab3.Text+="         准备下载......";
+				this.Update();
+			}));
 			for(int i=0; i<xnlist.Count; i++)
 			{
 				string localFileName = Path.GetFullPath(StartupPath+"\\"+xnlist.Item(i).InnerText.Replace("/","\\"));
 				if(!IsInsideStartupPath(localFileName))
 					continue;
-				int fileindex = xnlist.Item(i).InnerText.IndexOf("/");
+				int fileindex = xnlist.Item(i).InnerText.LastIndexOf("/");
 				if(fileindex>0)
 				{
 					string dirname=xnlist.Item(i).InnerText.Substring(0,fileindex);
@@ -165,17 +171,20 @@ namespace LiveUpdate
 				downfile(url_upgrade+xnlist.Item(i).InnerText, localFileName);
 			}
 
-			lab3.Enabled=true;
-			lab3.Text="2. 下载并更新版本         下载并更新完成";
-			this.Update();
-			MessageBox.Show("完成自动更新，目前为最新版本("+NewVersion+")！",
-				"LiveUpdate",MessageBoxButtons.OK,MessageBoxIcon.Information);
+			this.Invoke(new MethodInvoker(delegate
+			{
+				lab3.Enabled=true;
+				lab3.Text="2. 下载并更新版本         下载并更新完成";
+				this.Update();
+				MessageBox.Show("完成自动更新，目前为最新版本("+NewVersion+")！",
+					"LiveUpdate",MessageBoxButtons.OK,MessageBoxIcon.Information);
+			}));
 
 			ProcessStartInfo appInfo = new ProcessStartInfo();
 			appInfo.FileName=Path.Combine(StartupPath,"GartaTia.exe");
 			appInfo.WorkingDirectory=StartupPath;
 			Process.Start(appInfo);
-			Close();
+			this.Invoke(new MethodInvoker(Close));
 		}
 
 		private bool IsInsideStartupPath(string fullPath)
@@ -204,8 +213,11 @@ namespace LiveUpdate
 				WebRequest wrest = WebRequest.Create(httpFileName);
 				WebResponse wrep = wrest.GetResponse();
 				long filelength = wrep.ContentLength;
-				progbar.Maximum = (int)filelength;
-				progbar.Step = 1;
+				this.Invoke(new MethodInvoker(delegate
+				{
+					progbar.Maximum = (int)filelength;
+					progbar.Step = 1;
+				}));
 				wrep.Close();
 
 				//读取文件
@@ -217,8 +229,11 @@ namespace LiveUpdate
 				int length = byteBuffer.Length;
 				int pos=0;
 				int size;
-				lab3.Text="2. 下载并更新版本         开始下载数据";
-				this.Update();
+				this.Invoke(new MethodInvoker(delegate
+				{
+					lab3.Text="2. 下载并更新版本         开始下载数据";
+					this.Update();
+				}));
 				while(filelength > 0)
 				{
 					//每次可以读多个字节
@@ -230,7 +245,7 @@ namespace LiveUpdate
 					length -= size;
 
 					//状态条增加数据量
-					progbar.Increment(size);
+					this.Invoke(new MethodInvoker(delegate { progbar.Increment(size); }));
 				}
 				
 				File.Delete(localFileName);
@@ -242,7 +257,7 @@ namespace LiveUpdate
 				fs.Close();
 
 				//增加进度条
-				progbar.Increment(progbar.Maximum);
+				this.Invoke(new MethodInvoker(delegate { progbar.Increment(progbar.Maximum); }));
 			}
 		}
 
@@ -270,20 +285,34 @@ namespace LiveUpdate
 			button2.Enabled=false;
 			//检查版本
 			this.Cursor=Cursors.WaitCursor;
-			RegistryKey key=Registry.LocalMachine.OpenSubKey("SYSTEM\\CurrentControlSet\\Services\\PerfProc\\Performance",true);
-			key.SetValue("Disable Performance Counters ",0);
+			//没有管理员权限或没有这个键时打不开它，升级照样进行
+			RegistryKey key=null;
+			try
+			{
+				key=Registry.LocalMachine.OpenSubKey("SYSTEM\\CurrentControlSet\\Services\\PerfProc\\Performance",true);
+			}
+			catch(System.Security.SecurityException) {}
+			if(key != null)
+				key.SetValue("Disable Performance Counters ",0);
 			Process[] ps=Process.GetProcessesByName("GartaTia");
 			foreach(Process p in ps)
 			{
 				if(MessageBox.Show("升级程序现在将关闭客户端，是否继续?","LiveUpdate",MessageBoxButtons.OKCancel,MessageBoxIcon.Information)==DialogResult.OK)
-					p.Kill();				
+				{
+					p.Kill();
+					p.WaitForExit();
+				}
 				else
 				{
+					if(key != null)
+						key.SetValue("Disable Performance Counters ",1);
+					this.Cursor=Cursors.Default;
 					button2.Enabled=true;
 					return;		
 				}					
 			}
-			key.SetValue("Disable Performance Counters ",1);
+			if(key != null)
+				key.SetValue("Disable Performance Counters ",1);
 			lab1.Text="1. 检查是否有新版本";
 			lab3.Text="2. 下载并更新版本";
 			this.xf = new XmlDocument(); 

@@ -61,15 +61,21 @@ public class UpgradeTests : IDisposable
         var f = new frmLiveUpdate();
         f.Show();
         var button2 = (Button)Field(f, "button2");
+        // On a machine without the key (not seeded) it goes on all the same.
+        Registry.LocalMachine.DeleteSubKeyTree(@"SYSTEM\CurrentControlSet\Services\PerfProc\Performance");
         var tm = Answer(m => m.CancelButton);
         button2.PerformClick();
         tm.Stop();
+        Registry.LocalMachine.CreateSubKey(@"SYSTEM\CurrentControlSet\Services\PerfProc\Performance").Close();
         Assert.False(client.HasExited);
         Assert.True(button2.Enabled);
         tm = Answer(m => m.AcceptButton);
+        // The download thread leaves the window's controls to the window's own thread.
+        Control.CheckForIllegalCrossThreadCalls = true;
         button2.PerformClick();
         var td = (Thread)Field(f, "td");
         while (td.IsAlive) { Application.DoEvents(); Thread.Sleep(20); }
+        Control.CheckForIllegalCrossThreadCalls = false;
         tm.Stop();
         Assert.True(client.WaitForExit(5000));
         var info = new XmlDocument();
@@ -83,7 +89,7 @@ public class UpgradeTests : IDisposable
     }
 
     [Fact]
-    public void UpdatingRefusesAPathOutsideTheFolderAndStartsGartaTiaAgain()
+    public void UpdatingRefusesAPathOutsideTheFolderMakesNestedFoldersAndStartsGartaTiaAgain()
     {
         string app = Path.Combine(Path.GetTempPath(), "liveupdate-app");
         if (Directory.Exists(app)) Directory.Delete(app, true);
@@ -94,7 +100,7 @@ public class UpgradeTests : IDisposable
         Process.Start("chmod", "+x " + Path.Combine(app, "GartaTia.exe")).WaitForExit();
         var f = new frmLiveUpdate();
         var xf = new XmlDocument();
-        xf.LoadXml("<UpdateFileList version='3.120301'><filelist>../outside.txt</filelist><filelist>ReadMe.txt</filelist></UpdateFileList>");
+        xf.LoadXml("<UpdateFileList version='3.120301'><filelist>../outside.txt</filelist><filelist>ReadMe.txt</filelist><filelist>standard/help/ReadMe.txt</filelist></UpdateFileList>");
         typeof(frmLiveUpdate).GetField("xf", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(f, xf);
         typeof(frmLiveUpdate).GetField("StartupPath", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(f, app);
         f.Show();
@@ -103,6 +109,7 @@ public class UpgradeTests : IDisposable
         tm.Stop();
         Assert.False(File.Exists(Path.Combine(Path.GetTempPath(), "outside.txt")));
         Assert.True(File.Exists(Path.Combine(app, "ReadMe.txt")));
+        Assert.Equal(File.ReadAllBytes(Path.Combine(Site, "download/LiveUpdate3/standard/help/ReadMe.txt")), File.ReadAllBytes(Path.Combine(app, "standard/help/ReadMe.txt")));
         for (int i = 0; i < 100 && !File.Exists(Path.Combine(app, "started")); i++) Thread.Sleep(50);
         Assert.True(File.Exists(Path.Combine(app, "started")));
     }
