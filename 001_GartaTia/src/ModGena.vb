@@ -107,6 +107,7 @@ Module ModGena
                     cmd.CommandText = "select * from Medicine"
                     da = New OleDbDataAdapter(cmd)
                     da.Fill(dsMedicine)
+                    cn.Close()
 
                     formstyle = AppNames.westmedicine
                     fmMain = New frmMainW
@@ -324,7 +325,7 @@ Module ModGena
         Dim retstr As String
         Dim arr As Array = Split(strval, vbCrLf)
         For i = 0 To arr.Length - 1
-            retstr = retstr & "<BR>" & arr(i) & "</BR>"
+            retstr = retstr & "<BR>" & System.Security.SecurityElement.Escape(arr(i)) & "</BR>"
         Next
         Return retstr
     End Function

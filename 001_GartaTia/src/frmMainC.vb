@@ -435,7 +435,7 @@ L0:
             wrr.WriteLine("<西医资料>")
             ' Columns are read by position: name, clinical signs, treatment. This depends on the
             ' column order of xydetail.
-            wrr.WriteLine("<疾病名称>" & xyds.Tables(0).Rows(i).Item(0).ToString & "</疾病名称>")
+            wrr.WriteLine("<疾病名称>" & System.Security.SecurityElement.Escape(xyds.Tables(0).Rows(i).Item(0).ToString) & "</疾病名称>")
             wrr.WriteLine("<临床表现>" & formatfastr(xyds.Tables(0).Rows(i).Item(1).ToString) & "</临床表现>")
             wrr.WriteLine("<治疗方案>" & formatfastr(xyds.Tables(0).Rows(i).Item(2).ToString) & "</治疗方案>")
             wrr.WriteLine("</西医资料>")
@@ -516,6 +516,7 @@ L0:
     End Sub
 
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        On Error GoTo L0
         Dim xmlDoc As XmlDocument = New XmlDocument
         ' Without a resolver, external DTDs and entities in the downloaded file are not fetched.
         xmlDoc.XmlResolver = Nothing
@@ -534,15 +535,24 @@ L0:
         ' With no Version setting, 1.4 is used for the comparison.
         If CurVersion = "" Then CurVersion = "1.4"
 
-        ' Versions are compared as strings, not as numbers, so "1.10" sorts before "1.9". The
-        ' value is the first attribute of the UpdateFileList element.
-        If CurVersion.CompareTo(LatestVersion) < 0 Then
+        ' Versions are compared part by part as numbers, so "1.9" sorts before "1.10". The value
+        ' is the first attribute of the UpdateFileList element.
+        If New Version(CurVersion).CompareTo(New Version(LatestVersion)) < 0 Then
             Me.Label5.Text = "现在最新版本号为" & LatestVersion & "，建议您尽快升级为最新版本！"
         Else
             Me.Panel1.Visible = False
             Me.Timer2.Enabled = False
         End If
 
+L0:
+        ' As in frmMainW, a failed fetch is reported and the window still opens.
+        If Err.Number > 0 Then
+            If Err.Number = 5 Then
+                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
+            Else
+                CFMsgBox(Err.Description, MessageBoxButtons.OK)
+            End If
+        End If
     End Sub
 
     Private Sub Pic_title_left_MouseDown(sender As Object, e As MouseEventArgs) Handles Pic_title_left.MouseDown

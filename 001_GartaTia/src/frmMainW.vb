@@ -426,7 +426,7 @@ L0:
             swxy.WriteLine("<西医资料>")
             ' Columns are read by position: 0 name, 1 clinical findings, 2 treatment, matching the
             ' elements written.
-            swxy.WriteLine("<疾病名称>" & DsXy.Tables(0).Rows(i).Item(0).ToString & "</疾病名称>")
+            swxy.WriteLine("<疾病名称>" & System.Security.SecurityElement.Escape(DsXy.Tables(0).Rows(i).Item(0).ToString) & "</疾病名称>")
             swxy.WriteLine("<临床表现>" & formatfastr(DsXy.Tables(0).Rows(i).Item(1).ToString) & "</临床表现>")
             swxy.WriteLine("<治疗方案>" & formatfastr(DsXy.Tables(0).Rows(i).Item(2).ToString) & "</治疗方案>")
             swxy.WriteLine("</西医资料>")
@@ -471,19 +471,28 @@ L0:
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        On Error GoTo L0
         Dim url As String
         Dim X As New XmlDocument()
         CurVersion = System.Configuration.ConfigurationSettings.AppSettings.Get("Version")
         If CurVersion = "" Then
-            CurVersion = "3.110515"
+            CurVersion = "3.110901"
         End If
         X.XmlResolver = Nothing
         X.Load("http://www.docsvc-cn.example/download/LiveUpdate3/LiveUpdateInfo.xml")
         url = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
-        If CurVersion.CompareTo(url) < 0 Then
+        If New Version(CurVersion).CompareTo(New Version(url)) < 0 Then
             System.Diagnostics.Process.Start(Application.StartupPath + "//liveupdate3.exe")
         Else
             MessageBox.Show("目前已经是最新版本(V" & CurVersion & ")！", "LiveUpdate", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+L0:
+        If Err.Number > 0 Then
+            If Err.Number = 5 Then
+                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
+            Else
+                CFMsgBox(Err.Description, MessageBoxButtons.OK)
+            End If
         End If
     End Sub
 
@@ -521,22 +530,32 @@ L0:
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        On Error GoTo L0
         Dim url As String
         Dim X As New XmlDocument()
         CurVersion = System.Configuration.ConfigurationSettings.AppSettings.Get("Version")
         If CurVersion = "" Then
-            CurVersion = "3.110515"
+            CurVersion = "3.110901"
         End If
         X.XmlResolver = Nothing
         X.Load("http://www.docsvc-cn.example/download/LiveUpdate3/LiveUpdateInfo.xml")
         url = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
-        ' Same string comparison as at load. When the server is newer, Timer2 slides the notice
+        ' Same version comparison as at load. When the server is newer, Timer2 slides the notice
         ' panel away after the updater starts.
-        If CurVersion.CompareTo(url) < 0 Then
+        If New Version(CurVersion).CompareTo(New Version(url)) < 0 Then
             System.Diagnostics.Process.Start(Application.StartupPath + "//liveupdate3.exe")
             Timer2.Enabled = True
         Else
             MessageBox.Show("目前已经是最新版本(V" & CurVersion & ")！", "LiveUpdate", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+L0:
+        ' As at load, a failed fetch or an update info without the node is reported, not thrown.
+        If Err.Number > 0 Then
+            If Err.Number = 5 Then
+                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
+            Else
+                CFMsgBox(Err.Description, MessageBoxButtons.OK)
+            End If
         End If
     End Sub
 
@@ -565,9 +584,8 @@ L0:
         If CurVersion = "" Then
             CurVersion = "3.110901"
         End If
-        ' CompareTo compares strings, not numbers, so the local and server versions must share the
-        ' same digit layout; "3.9" would sort after "3.10".
-        If CurVersion.CompareTo(url) < 0 Then
+        ' The versions are compared part by part as numbers, so "3.9" sorts before "3.10".
+        If New Version(CurVersion).CompareTo(New Version(url)) < 0 Then
             Label10.Text = "现在最新版本号为" & url & "，建议您尽快升级为最新版本！"
         Else
             ' When already current, the notice panel is hidden and Timer2 stays off.

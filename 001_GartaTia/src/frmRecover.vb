@@ -53,7 +53,8 @@ Partial Public Class frmRecover
 
         FolderBrowserDialog1.Description = "请找到您存放数据备份的文件夹"
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Only bingl.db is looked for, and the matching price list is expected beside it.
+            ' Only bingl.db is looked for. The matching price list beside it is restored when the
+            ' backup has one.
             If Not File.Exists(FolderBrowserDialog1.SelectedPath & "\\bingl.db") Then
                 If Not File.Exists(FolderBrowserDialog1.SelectedPath & "\\华康数据备份\\bingl.db") Then
                     MsgBox("没有找到备份文件，恢复失败", MsgBoxStyle.Information)
@@ -67,9 +68,9 @@ Partial Public Class frmRecover
 
             Select Case formstyle
                 Case AppNames.standard
-                    File.Copy(strBackupPath & "\\price.xml", AppResPath & "\\price.xml", True)
+                    If File.Exists(strBackupPath & "\\price.xml") Then File.Copy(strBackupPath & "\\price.xml", AppResPath & "\\price.xml", True)
                 Case AppNames.westmedicine
-                    File.Copy(strBackupPath & "\\wprice.xml", AppResPath & "\\wprice.xml", True)
+                    If File.Exists(strBackupPath & "\\wprice.xml") Then File.Copy(strBackupPath & "\\wprice.xml", AppResPath & "\\wprice.xml", True)
             End Select
 
             File.Copy(strBackupPath & "\\bingl.db", Application.StartupPath & "\\bingl.db", True)

@@ -188,7 +188,7 @@ Partial Class frmSelInfo
         Me.txtBirthday.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.txtBirthday.Font = New System.Drawing.Font("宋体", 9.0!)
         Me.txtBirthday.Location = New System.Drawing.Point(152, 190)
-        Me.txtBirthday.MaxDate = New Date(2011, 11, 11, 0, 0, 0, 0)
+        Me.txtBirthday.MaxDate = Date.Today
         Me.txtBirthday.MinDate = New Date(1900, 1, 1, 0, 0, 0, 0)
         Me.txtBirthday.Name = "txtBirthday"
         Me.txtBirthday.Size = New System.Drawing.Size(120, 21)

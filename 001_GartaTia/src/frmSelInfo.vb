@@ -134,9 +134,9 @@ Public Class frmSelInfo
             .JiLiang = Me.NumSum.Value
             .DrName = CurrentOption
             .PWJJ = chkpwjj.Checked
-            ' txtDate holds Now() as text, set in Load. The text must be in a format that zh-CN
-            ' parsing accepts, or Date.Parse throws.
-            .JZDate = Date.Parse(Me.txtDate.Text, New System.Globalization.CultureInfo("zh-CN"))
+            ' txtDate holds Now() as text in the current culture, set in Load, and is read back in
+            ' that culture.
+            .JZDate = Date.Parse(Me.txtDate.Text, System.Globalization.CultureInfo.CurrentCulture)
             Dim db As New BinglDataAdapter(BinglId)
             db.SaveBaseInfo(mPatient)
             ' A new case gets its id from the adapter on first save. Reassigning it through the
@@ -228,6 +228,7 @@ Public Class frmSelInfo
 
                 OpenReportFilter = ""
                 Me.Panel1.Visible = False
+                If Err.Number <> 0 Then CFMsgBox("打开咨询报告失败，导致该错误可能的原因是：" & Err.Description, MessageBoxButtons.OK)
             End If
         End If
 
@@ -345,7 +346,8 @@ Public Class frmSelInfo
     End Sub
 
     Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
-        CurrentOption = "会诊中心"
+        ' Only ticking it picks the centre; it is unticked when a case with other doctors opens.
+        If RadioButton1.Checked Then CurrentOption = "会诊中心"
         If Me.txtmainz.Text <> "" Or Me.txtnextz.Text <> "" Then
             Me.cmdSubmit.Enabled = True
         Else

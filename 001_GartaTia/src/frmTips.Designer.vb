@@ -11,7 +11,12 @@ Partial Class frmTips
 
     'Form 重写 Dispose，以清理组件列表。
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
-        MyBase.Hide()
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
     End Sub
 
     'Windows 窗体设计器所必需的

@@ -53,8 +53,12 @@ Public Class ClientTests
         fm.txtbornin.Text = "北京"
         fm.txtAddr.Text = "北京市东城区"
         fm.txtPostcode.Text = "100000"
+        ' A young child's birth date is taken.
+        Dim born As Date = Date.Today.AddYears(-2)
+        fm.txtBirthday.Value = born
         Raise(fm.cmdSave, "OnClick")
         Dim saved As oblavik.PatientInfo = New BinglDataAdapter(fm.BinglId).GetPatient()
+        Assert.Equal(born, saved.Birthday)
         Assert.Equal("李四", saved.FullName)
         Assert.Equal("男", saved.Gender)
         Assert.Equal("会诊中心", saved.DrName)
@@ -75,6 +79,16 @@ Public Class ClientTests
         fm.RadioButton2.PerformClick()
         Raise(fm.cmdSave, "OnClick")
         Assert.Equal("孙思邈,神农", New BinglDataAdapter(fm.BinglId).GetPatient().DrName)
+
+        ' 复诊 in the case library reopens the case with its doctors, and saving it keeps them.
+        Raise(DirectCast(fmMain, Form).Controls.Find("PicSearch", True)(0), "OnClick")
+        Dim library As frmBrowBingl = fmMain.fmBrowBingl
+        library.lvBingl.Items(0).Selected = True
+        Raise(library.ToolBar1, "OnButtonClick", New ToolBarButtonClickEventArgs(library.ToolBar1.Buttons(1)))
+        Dim again As frmSelInfo = fmMain.current_frmSelInfo
+        Assert.True(again.RadioButton2.Checked)
+        Raise(again.cmdSave, "OnClick")
+        Assert.Equal("孙思邈,神农", New BinglDataAdapter(again.BinglId).GetPatient().DrName)
     End Sub
 
     <Fact>

@@ -127,6 +127,28 @@ Public Class WebTests
             Threading.Thread.Sleep(100)
         Next
         Assert.Equal(1, started)
+
+        ' The network is down: 升级 and frmMainC's start each say so in a message, and nothing is
+        ' left unhandled.
+        Dim shown As New List(Of String)
+        Dim answer As Action(Of frmMsg) = Sub(m)
+                                              shown.Add(m.labMsg.Text)
+                                              m.BtnOk.PerformClick()
+                                          End Sub
+        Dim keep As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
+        Try
+            WhenDialog(answer)
+            Raise(w.Button1, "OnClick")
+            c = NewMainC()
+            WhenDialog(answer)
+            c.Show()
+        Finally
+            WebRequest.DefaultWebProxy = keep
+        End Try
+        Assert.Equal({"由于网络连接失败，某些功能将不能使用。", "由于网络连接失败，某些功能将不能使用。"}, shown)
+        Assert.True(c.Visible)
+        c.Dispose()
         w.Dispose()
     End Sub
 
