@@ -316,7 +316,18 @@ namespace LiveUpdate
 			lab1.Text="1. 检查是否有新版本";
 			lab3.Text="2. 下载并更新版本";
 			this.xf = new XmlDocument(); 
-			xf.Load(url_upgrade+"/LiveUpdateInfo.xml");
+			try
+			{
+				xf.Load(url_upgrade+"/LiveUpdateInfo.xml");
+			}
+			catch(WebException ex)
+			{
+				//网络不通或升级站点没有响应
+				MessageBox.Show(ex.Message,"LiveUpdate",MessageBoxButtons.OK,MessageBoxIcon.Error);
+				this.Cursor=Cursors.Default;
+				button2.Enabled=true;
+				return;
+			}
 			NewVersion= (xf.SelectSingleNode("UpdateFileList").Attributes).Item(0).Value;
 			lab1.Text+="      升级到最新版本("+NewVersion+")";
 			this.Update();

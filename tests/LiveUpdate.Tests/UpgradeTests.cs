@@ -70,6 +70,13 @@ public class UpgradeTests : IDisposable
         Assert.False(client.HasExited);
         Assert.True(button2.Enabled);
         tm = Answer(m => m.AcceptButton);
+        // The update site can't be reached: it says so, and 开始升级 can be clicked again.
+        var url = typeof(frmLiveUpdate).GetField("url_upgrade", BindingFlags.NonPublic | BindingFlags.Instance);
+        string site = (string)url.GetValue(f);
+        url.SetValue(f, "http://127.0.0.1:9/");
+        button2.PerformClick();
+        Assert.True(button2.Enabled);
+        url.SetValue(f, site);
         // The download thread leaves the window's controls to the window's own thread.
         Control.CheckForIllegalCrossThreadCalls = true;
         button2.PerformClick();
