@@ -31,6 +31,16 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             data = dt
         End Sub
 
+        ''' <summary>Lets go of the layout and the data, as Crystal's Close releases the report.</summary>
+        Public Sub Close()
+            layout.Clear()
+            data = Nothing
+        End Sub
+
+        Public Sub Dispose()
+            Close()
+        End Sub
+
         ''' <summary>The text of each page, filled from the first data row.</summary>
         Friend Function RenderPages() As List(Of String)
             Dim pages As New List(Of String)

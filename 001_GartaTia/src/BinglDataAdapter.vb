@@ -251,6 +251,7 @@ Public Class BinglDataAdapter
             myZss(count).Level = Short.Parse(casedr(8).ToString)
             myZss(count).BinglId = CInt(mBinglId)
         End While
+        casedr.Close()
         patient.zss = myZss
         Return patient
     End Function
@@ -339,7 +340,7 @@ Public Class BinglDataAdapter
             binglAdp.Fill(dt)
             mChufang = dt.Rows(0).Item("chufang").ToString
         Catch ex As Exception
-            mChufang = ex.Message
+            mChufang = ""
         End Try
         Return mChufang
     End Function
@@ -350,7 +351,7 @@ Public Class BinglDataAdapter
             binglAdp.Fill(dt)
             mStatus = dt.Rows(0).Item("catalog").ToString
         Catch ex As Exception
-            mStatus = ex.Message
+            mStatus = ""
         End Try
         Return mStatus
     End Function
@@ -392,6 +393,7 @@ Public Class BinglDataAdapter
             binglTrans.Commit()
         Catch ex As Exception
             binglTrans.Rollback()
+            Throw ex
         Finally
             binglConn.Close()
         End Try
@@ -529,7 +531,7 @@ Public Class BinglDataAdapter
                 End If
             End If
         Catch ex As Exception
-            binglTrans.Rollback()
+            ' The caller of Update rolls the transaction back.
             Throw ex
         End Try
     End Sub
@@ -558,7 +560,7 @@ Public Class BinglDataAdapter
                 Else
                     strsj += "," & mstring
                 End If
-                strCase = strCase.Replace(mstring, "").Trim(",")
+                strCase = ("," & strCase & ",").Replace("," & mstring & ",", ",").Trim(",")
             End If
         Next
     End Sub

@@ -21,10 +21,17 @@ Public Class clsReport
             Exit Sub
         End If
         Dim template As StreamReader = New StreamReader(templatePath)
-        If File.Exists(reportPath) Then
-            File.Delete(reportPath)
-        End If
-        File.Copy(templatePath, reportPath)
+        ' A report.html that can't be replaced (e.g. open in another program) is reported, not made.
+        Try
+            If File.Exists(reportPath) Then
+                File.Delete(reportPath)
+            End If
+            File.Copy(templatePath, reportPath)
+        Catch ex As Exception
+            template.Close()
+            CFMsgBox(ex.Message, MessageBoxButtons.OK)
+            Exit Sub
+        End Try
         Dim report As StreamWriter = New StreamWriter(reportPath)
         Dim tmp As String = template.ReadToEnd()
         report.Write(WriteData(tmp))

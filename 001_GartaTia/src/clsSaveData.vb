@@ -32,19 +32,21 @@ Public Class clsSaveData
     Private Sub HandleRange()
         On Error GoTo Errhandle
         fmMain.fmprice.SaveCurPage2DataTable()
-        ' The full data is written before the removals below, which change xmlds itself.
+        ' The full data is written first; the removals below work on a copy, so xmlds keeps its
+        ' columns for the next save.
         fmMain.fmprice.xmlds.WriteXml(AppResPath & "//wPrice.xml", XmlWriteMode.WriteSchema)
+        Dim rangeds As DataSet = fmMain.fmprice.xmlds.Copy
         ' A column used by a relation or constraint can't be removed, so these go first.
-        fmMain.fmprice.xmlds.Relations.RemoveAt(0)
-        fmMain.fmprice.xmlds.Tables(1).Constraints.RemoveAt(0)
+        rangeds.Relations.RemoveAt(0)
+        rangeds.Tables(1).Constraints.RemoveAt(0)
         ' Removed from the highest index down, so 8, 2 and 0 all refer to the original
         ' positions.
-        fmMain.fmprice.xmlds.Tables("Price").Columns.RemoveAt(8)
-        fmMain.fmprice.xmlds.Tables("Price").Columns.RemoveAt(2)
-        fmMain.fmprice.xmlds.Tables("Price").Columns.RemoveAt(0)
-        Dim drs() As DataRow = fmMain.fmprice.xmlds.Tables("Price").Select("jg<>'0'"), ds As DataSet = New DataSet
+        rangeds.Tables("Price").Columns.RemoveAt(8)
+        rangeds.Tables("Price").Columns.RemoveAt(2)
+        rangeds.Tables("Price").Columns.RemoveAt(0)
+        Dim drs() As DataRow = rangeds.Tables("Price").Select("jg<>'0'"), ds As DataSet = New DataSet
         Dim DataTable1 As DataTable = New DataTable
-        DataTable1 = fmMain.fmprice.xmlds.Tables("Price").Clone
+        DataTable1 = rangeds.Tables("Price").Clone
         Dim mdr As DataRow
         For Each mdr In drs
             DataTable1.ImportRow(mdr)

@@ -145,6 +145,7 @@ Public Class frmBrowBingl
         Dim guMuDs As New DataSet
         guMuDa.SelectCommand = guMuCmd
         guMuDa.Fill(guMuDs)
+        cn.Close()
         Me.dvBingl = Nothing
         Me.dvBingl = guMuDs.Tables(0).DefaultView
         ' Each form style only shows its own catalog range: 0-2 for standard, 3-5 for

@@ -38,12 +38,13 @@ Public Class frmCash
         Dim cmd As New OleDb.OleDbCommand("SELECT huanze.chufang, huanze.jiliang FROM(huanze) WHERE (((huanze.Id)=?))", cn)
         cmd.Parameters.AddWithValue("?", m_binglid)
         Dim dar As OleDb.OleDbDataReader = cmd.ExecuteReader
-        Dim processstr As String
+        Dim processstr As String = ""
         Dim jiliang As Int16
         ' With several matching rows, the last row's prescription and dose count win. A null
         ' prescription leaves only the headers shown.
         While dar.Read
             If dar.GetValue(0) Is DBNull.Value Then
+                dar.Close()
                 Exit Sub
             End If
             ' Line breaks become full-width commas, so each line of the prescription splits like a
@@ -67,6 +68,8 @@ Public Class frmCash
             End If
         Next
 
+        ' No matching row, or a prescription without a name in it, also leaves only the headers.
+        If idstrs = "" Then Exit Sub
         idstrs = idstrs.Substring(0, idstrs.Length - 1)
 
         Dim ds As New DataSet
@@ -84,8 +87,9 @@ Public Class frmCash
             For j = 0 To ymstrs.Length - 1 Step 2
                 If ymstrs(j) = dv.Item(i)(1) Then
                     ' Column 0 of the in-memory price row is overwritten with the prescribed
-                    ' grams. Herbs missing from the price list get no row.
-                    dv.Item(i)(0) = ymstrs(j + 1)
+                    ' grams, 0 for a last herb with no dose after it. Herbs missing from the price
+                    ' list get no row.
+                    dv.Item(i)(0) = If(j + 1 < ymstrs.Length, ymstrs(j + 1), "0")
                     Exit For
                 End If
             Next

@@ -26,9 +26,14 @@ Public Class frmModifyCF
     End Sub
 
     Private Sub BtnOk_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
-        ' A changed prescription is saved as a new record, whose id the report then reopens.
+        ' A changed prescription is saved as a new record, whose id the report then reopens. A save
+        ' that fails is reported, and the id stays as it was.
         If txtChufang.Text <> myadp.GetChufang Then
-            m_binglid = myadp.ModifyChufang(txtChufang.Text)
+            Try
+                m_binglid = myadp.ModifyChufang(txtChufang.Text)
+            Catch ex As Exception
+                CFMsgBox("保存处方失败，导致该错误可能的原因是：" & ex.Message, MessageBoxButtons.OK)
+            End Try
         End If
         Close()
 

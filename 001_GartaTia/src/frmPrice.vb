@@ -119,7 +119,7 @@ Public Class frmPrice
 
     Private Sub saver_finished(ByVal rtn As Boolean) Handles saver.finished
         If rtn Then labState.Text = "保存成功" Else labState.Text = "保存失败"
-        ' The western upload removes columns from xmlds; the saved file is read back for further edits.
+        ' After a western upload the saved file is read back for further edits.
         If formstyle = AppNames.westmedicine Then LoadPrice()
     End Sub
 End Class

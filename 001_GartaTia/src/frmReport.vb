@@ -50,6 +50,11 @@ Partial Public Class frmReport
         Dim col As DataColumn
         Dim da As New OleDb.OleDbDataAdapter
 
+        ' The report opened before is closed and released.
+        If Not oRpt Is Nothing Then
+            oRpt.Close()
+            oRpt.Dispose()
+        End If
         oRpt = New ReportDocument()
         Select Case formstyle
             Case AppNames.standard
@@ -78,9 +83,11 @@ Partial Public Class frmReport
         Dim temp As Object
         oRpt.SetDataSource(ds.Tables(0))
         temp = ds.Tables(0).Rows(0).Item("chufang")
-        ' A null prescription leaves chufang as it was.
+        ' A null prescription leaves chufang empty.
         If Not temp Is System.DBNull.Value Then
             chufang = temp.ToString
+        Else
+            chufang = ""
         End If
 
         Dim strTitle As String = ConfigurationSettings.AppSettings.Get("UnitName")
@@ -104,6 +111,13 @@ L0:
                     cn.Close()
                 End If
             End If
+        End If
+    End Sub
+
+    Private Sub frmReport_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        If Not oRpt Is Nothing Then
+            oRpt.Close()
+            oRpt.Dispose()
         End If
     End Sub
 

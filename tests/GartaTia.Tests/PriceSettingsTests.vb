@@ -57,10 +57,18 @@ Public Class PriceSettingsTests
             Dim main As New frmMainW
             Dim fm As frmPrice = OpenPrice(main, main.PicAstant)
             Assert.Equal(800, fm.Width)
+            ' A save while the service can't be reached shows the error; the next save still uploads.
+            Dim url As String = cfsv.Url
+            cfsv.Url = "http://127.0.0.1:9/cifangservice/cifangservice.asmx"
+            WhenDialog(Of Form)(Sub(f) f.Close())
+            fm.BtnSave.PerformClick()
+            cfsv.Url = url
+            Dim secondError As Timer = WhenDialog(Of Form)(Sub(f) f.Close())
             ' 对乙酰氨基酚片 leaves the stock (price 0) and 布洛芬缓释胶囊 joins it.
             fm.dgPrice.Rows(0).Cells("jg").Value = 0D
             fm.dgPrice.Rows(1).Cells("jg").Value = 0.5D
             fm.BtnSave.PerformClick()
+            secondError.Stop()
             Assert.Equal("保存成功", fm.labState.Text)
             Dim saved As New DataSet
             saved.ReadXml(file)

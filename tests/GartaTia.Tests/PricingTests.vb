@@ -14,6 +14,14 @@ Public Class PricingTests
         fm.Show()
         Assert.Equal({"川芎 0.06 10g 0.6", "白芷 0.04 10g 0.4", "羌活 0.12 6g 0.72", "每剂价格：1.72 元", "总价：1.72 * 7 = 12.04 元"}, Lines(fm.Panel1))
         fm.Close()
+        ' A case deleted since its report opened leaves only the headers, as a null prescription does.
+        Dim rp As frmReport = ReportTests.OpenReport(id)
+        Call New BinglDataAdapter(id).DelBingl()
+        Raise(rp.LinkLabel3, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(rp.LinkLabel3.Links(0)))
+        fm = Application.OpenForms.OfType(Of frmCash).Single()
+        Assert.Empty(Lines(fm.Panel1))
+        fm.Dispose()
+        rp.MdiParent.Dispose()
     End Sub
 
     <Fact>

@@ -22,7 +22,7 @@ Public Class ReportTests
     End Function
 
     ''' <summary>The report window as the case library opens it, in an MDI main window.</summary>
-    Private Shared Function OpenReport(ByVal id As String) As frmReport
+    Friend Shared Function OpenReport(ByVal id As String) As frmReport
         Dim host As New Form With {.IsMdiContainer = True, .Height = 700}
         host.Show()
         Dim rp As New frmReport With {.BinglId = id, .MdiParent = host}
@@ -84,6 +84,22 @@ Public Class ReportTests
         Assert.Equal(CStr(BinglStatus.BinglModified), New BinglDataAdapter(rp.BinglId).GetStatus())
         Assert.Equal("川芎 10g，白芷 10g，羌活 6g", New BinglDataAdapter(id).GetChufang())
         Assert.Contains("川芎 12g，白芷 10g", rp.CrystalReportViewer1.Text)
+        ' A save that fails (the case was deleted meanwhile) is reported, and the report stays.
+        Dim shownId As String = rp.BinglId
+        Call New BinglDataAdapter(shownId).DelBingl()
+        Raise(rp.LinkLabel2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(rp.LinkLabel2.Links(0)))
+        md = Application.OpenForms.OfType(Of frmModifyCF).Single()
+        md.IsSureColsed = False
+        md.txtChufang.Text = "川芎 15g"
+        Dim shown As String = Nothing
+        Dim answer As Timer = WhenDialog(Of frmMsg)(Sub(f)
+                                                         shown = f.labMsg.Text
+                                                         f.BtnOk.PerformClick()
+                                                     End Sub)
+        md.BtnOk.PerformClick()
+        answer.Stop()
+        Assert.StartsWith("保存处方失败", shown)
+        Assert.Equal(shownId, rp.BinglId)
         rp.MdiParent.Dispose()
     End Sub
 End Class
