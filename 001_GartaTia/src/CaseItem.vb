@@ -102,8 +102,9 @@ Public Class CaseItem
             CharArr = txtYear.Text.ToCharArray
 
             Dim c As Char
+            ' Only 0 to 9 pass: full-width digits and other numeric characters do not parse.
             For Each c In CharArr
-                If Char.IsNumber(c) = False Then
+                If (c >= "0"c And c <= "9"c) = False Then
                     ModGena.CFMsgBox("该位置只能输入整数数字,请检查!", MessageBoxButtons.OK)
                     blnValid = False
                     ' Cancelling keeps focus in this box until the value passes.
@@ -132,7 +133,7 @@ Public Class CaseItem
 
             Dim c As Char
             For Each c In CharArr
-                If Char.IsNumber(c) = False Then
+                If (c >= "0"c And c <= "9"c) = False Then
                     ModGena.CFMsgBox("该位置只能输入整数数字,请检查!", MessageBoxButtons.OK)
                     blnValid = False
                     e.Cancel = True
@@ -160,7 +161,7 @@ Public Class CaseItem
 
             Dim c As Char
             For Each c In CharArr
-                If Char.IsNumber(c) = False Then
+                If (c >= "0"c And c <= "9"c) = False Then
                     ModGena.CFMsgBox("该位置只能输入整数数字,请检查!", MessageBoxButtons.OK)
                     blnValid = False
                     e.Cancel = True

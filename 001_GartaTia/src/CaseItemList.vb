@@ -77,6 +77,8 @@ Public Class CaseItemList
             ci.chkSerious.Checked = hzjz.GetBoolean(7)
             CurrentZs &= hzjz.GetString(1) & ","
         Loop
+        hzjz.Close()
+        cn.Close()
         RaiseEvent ListChanged(CurrentZs.Trim(","))
     End Sub
     ''' <summary>
@@ -102,7 +104,7 @@ Public Class CaseItemList
             ' commands need. CaseID must be the primary key.
             da.FillSchema(ds, SchemaType.Source, "CaseDetail")
             da.Fill(ds.Tables("CaseDetail"))
-            Dim del(-1) As Short
+            Dim del(-1) As Integer
             Dim i As Short
             If dt.Rows.Count > 0 Then
                 For i = 0 To dt.Rows.Count - 1
@@ -164,7 +166,8 @@ Public Class CaseItemList
             da.Update(dt)
             cn.Close()
         Catch ex As Exception
-            Throw ex
+            cn.Close()
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -215,7 +218,8 @@ Public Class CaseItemList
         Next
     End Function
     Public Function Remove(ByVal key As String)
-        For Each tmp As Control In Me.Controls
+        ' A copy is walked, so removing an item does not skip the one after it.
+        For Each tmp As Control In Me.Controls.Cast(Of Control).ToArray()
             If Not (tmp Is Nothing) Then
                 If CType(tmp, CaseItem).Text = key Then
                     Me.Controls.Remove(tmp)

@@ -23,7 +23,7 @@ Public Class RadioButtonEx
             Return _CurrentPartName
         End Get
         Set(ByVal value As Object)
-            _CurrentPartName = "舌象"
+            _CurrentPartName = value
             RaiseEvent SelectChanged()
         End Set
     End Property

@@ -11,7 +11,7 @@ Public Class DataOprate
         If cn.State = ConnectionState.Open Then cn.Close()
         cn.Open()
         Dim ss As Int16
-        Dim result As String
+        Dim result As String = ""
         Dim rdr As OleDb.OleDbDataReader
         Dim left As String
         Dim inst As OleDb.OleDbCommand
@@ -69,6 +69,7 @@ Public Class DataOprate
                 ' Details1. left keeps the rest from the last such row.
                 If lv = 0 Then
                     result += rdr.GetString(0) + ","
+                    first = ""
                     GetAttribute(rdr.GetString(2) + "," + rdr.GetString(1), first, left)
                     If first <> "" Then
                         result = result + first + ","
@@ -88,9 +89,12 @@ Public Class DataOprate
             If left <> "" Then
                 result += left
             End If
+            rdr.Close()
+            cn.Close()
 
         Catch ex As Exception
-            Throw ex
+            cn.Close()
+            Throw
         End Try
 
         ' Only the outer commas are trimmed; inner empty entries stay.
@@ -146,7 +150,8 @@ Public Class DataOprate
             inst.ExecuteNonQuery()
             cn.Close()
         Catch ex As Exception
-            Throw ex
+            cn.Close()
+            Throw
 
         End Try
     End Sub

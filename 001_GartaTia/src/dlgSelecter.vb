@@ -132,8 +132,9 @@ ErrX:
             If sEvidence <> "" Then
                 While Not (keepSimple(e.Node))
                 End While
-                ' Appended only after checked ancestors and descendants are removed.
-                sEvidence = sEvidence & "," & e.Node.Text
+                ' Appended only after checked ancestors and descendants are removed, which can leave
+                ' nothing before it.
+                sEvidence = If(sEvidence = "", e.Node.Text, sEvidence & "," & e.Node.Text)
             Else
                 sEvidence = e.Node.Text
             End If

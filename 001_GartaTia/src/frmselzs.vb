@@ -23,6 +23,7 @@ Public Class frmselzs
 		Set(ByVal Value As String)
 			_partname = Value
 			If _partname <> "" And RadioButton2.Checked Then
+				If queryLoader IsNot Nothing Then queryLoader.Join()
 				Dim drs() As DataRow = dsSource.Tables(0).Select("name ='" & _partname & "'")
 				If drs.Length > 0 Then
 					part_id = Integer.Parse(drs(0).Item(0).ToString())
@@ -50,11 +51,14 @@ Public Class frmselzs
             Dim exp As String
             exp = Me.GetFullLike(Me.txtSearchKey.Text)
 
-            ' Narrows the search to the current body part, unless part_id is -1.
+            ' Narrows the search to the current body part, unless part_id is -1. A key of only
+            ' spaces gives no terms, so the part alone is the filter.
             If Me.part_id > -1 Then
-                exp = "part_id = " & Me.part_id.ToString & " and " & exp
+                exp = "part_id = " & Me.part_id.ToString & If(exp <> "", " and " & exp, "")
             End If
 
+            ' Waits while AreaQ.xml is still loading.
+            If queryLoader IsNot Nothing Then queryLoader.Join()
             drs = dsSource.Tables("MenuItem").Select(exp, "name ASC, self desc,system desc")
             ListQuery.Items.Clear()
             For Each dr In drs
@@ -408,13 +412,14 @@ L0:
         IsSaved = True
         bFirstSelect = True
 
-' Any error above skips to here, leaves IsSaved False, and the Close below then asks before
-' discarding.
+' Any error above skips to here, leaves IsSaved False, shows the error, and the Close below then
+' asks before discarding.
 L0:
 
         If Err.Number <> 0 Then
 
             IsSaved = False
+            CFMsgBox(Err.Description, MessageBoxButtons.OK)
 
         End If
         Me.Close()
@@ -533,23 +538,28 @@ L0:
 
     Private Sub loadwith()
         Dim ds As System.Data.DataSet
+        Dim zs As String = Me._zs
         Select Case formstyle
             Case AppNames.westmedicine
                 ' Westmedicine passes True, and the standard style uses the default.
-                ds = cfsv.GetAccompany(Me._zs, True)
+                ds = cfsv.GetAccompany(zs, True)
             Case AppNames.standard
-                ds = cfsv.GetAccompany(Me._zs)
+                ds = cfsv.GetAccompany(zs)
         End Select
         If ds Is Nothing Then Exit Sub
         Try
-            Me.BeginInvoke(New Action(Of DataSet)(AddressOf fillwith), ds)
+            Me.BeginInvoke(New Action(Of DataSet, String)(AddressOf fillwith), ds, zs)
         Catch ex As InvalidOperationException
             ' The collector has been closed while the list was loading.
         End Try
     End Sub
 
-    ''' <summary>Fills ListWith on the form's own thread, which Mono does not switch to by itself.</summary>
-    Private Sub fillwith(ByVal ds As DataSet)
+    ''' <summary>
+    ''' Fills ListWith on the form's own thread, which Mono does not switch to by itself. An answer
+    ''' for signs that have changed since is dropped: the thread started for the newer ones fills it.
+    ''' </summary>
+    Private Sub fillwith(ByVal ds As DataSet, ByVal zs As String)
+        If zs <> Me._zs Then Exit Sub
         Me.ListWith.Items.Clear()
         Dim dr As DataRow
 
@@ -576,13 +586,17 @@ L0:
     End Sub
 
     Private Sub loadQueryXml()
-        dsSource = New DataSet
-        dsSource.ReadXml(AppResPath + "\AreaQ.xml")
+        ' Filled aside and then published whole, so no search reads a half-filled list.
+        Dim ds As New DataSet
+        ds.ReadXml(AppResPath + "\AreaQ.xml")
+        dsSource = ds
         IsLoad = True
         setpos(AdjustControl.independence)
     End Sub
 
     Dim IsLoad As Boolean = False
+    ''' <summary>The thread reading AreaQ.xml, which the search waits for.</summary>
+    Dim queryLoader As System.Threading.Thread
     ''' <summary>
     ''' AreaQ.xml is read on a worker thread only when the tab titled 查询 is selected. Once it has
     ''' loaded, this handler does nothing.
@@ -592,6 +606,7 @@ L0:
         If TabControl1.SelectedTab.Text = "查询" Then
             Dim t As New System.Threading.Thread(AddressOf loadQueryXml)
             t.Name = "load areaq.xml"
+            queryLoader = t
             t.Start()
         End If
     End Sub
@@ -625,6 +640,17 @@ L0:
                 CaseItemLists.Remove(e.Node.Text)
         End Select
 
+    End Sub
+
+    ''' <summary>
+    ''' A click on the node that is already selected raises no BeforeSelect, so it is toggled here as
+    ''' BeforeSelect toggles any other clicked node. The click comes before the selection moves.
+    ''' </summary>
+    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
+        Dim hit As TreeViewHitTestLocations = TreeView1.HitTest(e.Location).Location
+        If e.Node Is TreeView1.SelectedNode And e.Button = MouseButtons.Left And (hit = TreeViewHitTestLocations.Label Or hit = TreeViewHitTestLocations.Image) Then
+            TreeView1_BeforeSelect(sender, New TreeViewCancelEventArgs(e.Node, False, TreeViewAction.ByMouse))
+        End If
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

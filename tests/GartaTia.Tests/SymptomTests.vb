@@ -59,6 +59,7 @@ Public Class SymptomTests
     Private Shared Sub Choose(ByVal click As Button, ByVal ParamArray names() As String)
         WhenDialog(Of dlgSelecter)(Sub(d)
                                       For Each n As TreeNode In d.tvwSelecter.Nodes
+                                          If names.Contains(n.Text) Then n.Checked = True
                                           For Each c As TreeNode In n.Nodes
                                               If names.Contains(c.Text) Then c.Checked = True
                                           Next
@@ -81,21 +82,39 @@ Public Class SymptomTests
         PickPart(z, "胸部")
         Tick(z, "胸闷", "气短", "胸闷", "咳嗽", "胸痛")
         Assert.Equal(",气短,咳嗽,胸痛,", z.CaseItemLists.CurrentZs)
+        ' Clicking the selected node again takes it off, and once more puts it back.
+        Dim chest As TreeNode = z.TreeView1.SelectedNode
+        For Each zs As String In {",气短,咳嗽,", ",气短,咳嗽,胸痛,"}
+            Raise(z.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(chest, MouseButtons.Left, 1, chest.Bounds.X + 2, chest.Bounds.Y + 2))
+            Assert.Equal(zs, z.CaseItemLists.CurrentZs)
+        Next
 
         OpenSearchTab(z)
         PickPart(z, "头部")
         z.RadioButton2.Checked = True
+        Assert.Contains("头痛", Search(z, " "))
         Assert.Equal({"偏头痛", "前额痛", "头痛"}.OrderBy(Function(s) s), Search(z, "痛", "头痛"))
         z.RadioButton1.Checked = True
         Assert.Equal({"失眠"}, Search(z, "眠", "失眠"))
 
         Dim ci As CaseItem = z.CaseItemLists("头痛")
         ci.chkSerious.Checked = True
-        Choose(ci.BtnTime, "午后")
+        ' Ticking a heading and then a time under it keeps the time alone.
+        Choose(ci.BtnTime, "发作时间", "午后")
         Choose(ci.BtnOther, "胀痛")
         Assert.Equal("午后", ci.txtTd1.Text)
         Assert.Equal("胀痛", ci.txtTd2.Text)
-        z.CaseItemLists("失眠").txtYear.Text = "1"
+        ' A full-width digit, as an input method types it, is refused with the message.
+        Dim sleep As CaseItem = z.CaseItemLists("失眠")
+        For Each box As TextBox In {sleep.txtYear, sleep.txtMonth, sleep.txtDay}
+            box.Text = "３"
+            WhenDialog(Of frmMsg)(Sub(f) f.BtnOk.PerformClick())
+            Dim validating As New ComponentModel.CancelEventArgs
+            Raise(box, "OnValidating", validating)
+            Assert.True(validating.Cancel)
+            box.Text = "0"
+        Next
+        sleep.txtYear.Text = "1"
         z.Button1.PerformClick()
 
         Assert.False(z.Visible)
@@ -126,12 +145,24 @@ Public Class SymptomTests
         StartService()
         Dim id As String = Nothing
         Dim z As frmselzs = OpenCollector(AppNames.chinesemedicine, id)
-        OpenSearchTab(z)
+        ' No symptoms yet: ranking them gives an empty list.
+        Assert.Equal("", New DataOprate(id).UpdateLevel())
+        ' A long-used database, whose detail rows are numbered past 32767.
+        If cn.State = ConnectionState.Closed Then cn.Open()
+        Dim seed As Common.DbCommand = cn.CreateCommand()
+        seed.CommandText = "INSERT INTO CaseDetail (CaseID, Id) VALUES (40000, 0)"
+        seed.ExecuteNonQuery()
+        ' Nothing is loaded at the start in this style; a key typed at once waits for AreaQ.xml.
+        dsSource = Nothing
+        z.TabControl1.SelectedIndex = 1
         Search(z, "悸", "心悸")
         Search(z, "发热", "发热")
         Search(z, "抽", "抽搐")
         z.Button1.PerformClick()
         Assert.False(z.Visible)
         Assert.Equal("(1)抽搐；(2)发热；(3)心悸；", GetBinglSummary(id))
+        z.CaseItemLists.Remove("心悸")
+        z.CaseItemLists.SaveToDB()
+        Assert.Equal("(1)抽搐；(2)发热；", GetBinglSummary(id))
     End Sub
 End Class
