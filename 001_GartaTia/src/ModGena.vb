@@ -336,6 +336,19 @@ Module ModGena
         Return fm.ReturnVal
     End Function
 
+    ''' <summary>
+    ''' Reports the error left by a failed fetch of the update information, then clears it: error 5
+    ''' as a lost network connection, any other with its own description.
+    ''' </summary>
+    Public Sub ReportUpdateInfoError()
+        If Err.Number = 5 Then
+            CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
+        Else
+            CFMsgBox(Err.Description, MessageBoxButtons.OK)
+        End If
+        Err.Clear()
+    End Sub
+
 #Region "HashCode Helper"
     Public Function GetHashString(ByVal strsou As String) As String
         Dim ustr As Encoding = New UTF8Encoding

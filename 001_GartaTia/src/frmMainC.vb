@@ -546,13 +546,7 @@ L0:
 
 L0:
         ' As in frmMainW, a failed fetch is reported and the window still opens.
-        If Err.Number > 0 Then
-            If Err.Number = 5 Then
-                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
-            Else
-                CFMsgBox(Err.Description, MessageBoxButtons.OK)
-            End If
-        End If
+        If Err.Number > 0 Then ReportUpdateInfoError()
     End Sub
 
     Private Sub Pic_title_left_MouseDown(sender As Object, e As MouseEventArgs) Handles Pic_title_left.MouseDown

@@ -487,13 +487,7 @@ L0:
             MessageBox.Show("目前已经是最新版本(V" & CurVersion & ")！", "LiveUpdate", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 L0:
-        If Err.Number > 0 Then
-            If Err.Number = 5 Then
-                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
-            Else
-                CFMsgBox(Err.Description, MessageBoxButtons.OK)
-            End If
-        End If
+        If Err.Number > 0 Then ReportUpdateInfoError()
     End Sub
 
     Private Sub PictureBox1_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseEnter
@@ -550,13 +544,7 @@ L0:
         End If
 L0:
         ' As at load, a failed fetch or an update info without the node is reported, not thrown.
-        If Err.Number > 0 Then
-            If Err.Number = 5 Then
-                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
-            Else
-                CFMsgBox(Err.Description, MessageBoxButtons.OK)
-            End If
-        End If
+        If Err.Number > 0 Then ReportUpdateInfoError()
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
@@ -593,16 +581,7 @@ L0:
             Timer2.Enabled = False
         End If
 L0:
-        If Err.Number > 0 Then
-            ' Error 5 is reported as a lost network connection. Any other error shows its own
-            ' description, and the form still opens.
-            If Err.Number = 5 Then
-                CFMsgBox("由于网络连接失败，某些功能将不能使用。", MessageBoxButtons.OK)
-                Err.Clear()
-            Else
-                CFMsgBox(Err.Description, MessageBoxButtons.OK)
-                Err.Clear()
-            End If
-        End If
+        ' A failed fetch is reported, and the form still opens.
+        If Err.Number > 0 Then ReportUpdateInfoError()
     End Sub
 End Class
