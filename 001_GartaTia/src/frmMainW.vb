@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On 
 Imports System.Xml
 Imports System.Data.OleDb
-Imports cfSoap
+Imports GartaTia.oblavik
 Imports System.IO
 Public Class frmMainW
     Const WM_NCLBUTTONDOWN As Integer = &HA1
