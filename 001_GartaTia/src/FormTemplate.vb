@@ -16,7 +16,7 @@ Public Class FormTemplate
     ''' <summary>
     ''' While True, closing the form asks for confirmation first, and Cancel keeps it open.
     ''' </summary>
-    Public IsSureColsed As Boolean = True
+    Public IsSureClosed As Boolean = True
 
     Private mResizenable As Boolean = True
     ''' <summary>
@@ -38,7 +38,7 @@ Public Class FormTemplate
     End Property
 
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
-        If IsSureColsed AndAlso Not e.Cancel Then
+        If IsSureClosed AndAlso Not e.Cancel Then
             If Not CFMsgBox("确认要关闭" & ChrW(&H201C) & Me.Text & ChrW(&H201D) & "吗？", MessageBoxButtons.OKCancel) Then
                 e.Cancel = True
                 Return

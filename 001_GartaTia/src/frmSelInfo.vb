@@ -73,9 +73,9 @@ Public Class frmSelInfo
     Public Sub New(Optional ByVal pBinglId As String = "-1")
         Me.InitializeComponent()
         Me.fmselzs = New frmselzs
-        Me.fmselzs.IsSureColsed = False
+        Me.fmselzs.IsSureClosed = False
         Me.fmRestrict = New GartaTia.frmRestrict
-        Me.fmRestrict.IsSureColsed = False
+        Me.fmRestrict.IsSureClosed = False
         ' The default "-1" starts a new case. Only a display serial is generated, and no id exists
         ' until the first save.
         If pBinglId = "-1" Then

@@ -9,7 +9,7 @@ Public Class PriceSettingsTests
         main.Show()
         Raise(picAstant, "OnClick")
         Dim fm As frmPrice = fmMain.fmprice
-        fm.IsSureColsed = False
+        fm.IsSureClosed = False
         Return fm
     End Function
 

@@ -89,7 +89,7 @@ Public Class ReportTests
         Call New BinglDataAdapter(shownId).DelBingl()
         Raise(rp.LinkLabel2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(rp.LinkLabel2.Links(0)))
         md = Application.OpenForms.OfType(Of frmModifyCF).Single()
-        md.IsSureColsed = False
+        md.IsSureClosed = False
         md.txtChufang.Text = "川芎 15g"
         Dim shown As String = Nothing
         Dim answer As Timer = WhenDialog(Of frmMsg)(Sub(f)

@@ -31,7 +31,7 @@ Public Class ServiceTests
     Public Sub FeesShowBalanceAndChargesInRange()
         StartService()
         curUserID = "poor"
-        Dim fm As New frmMuch With {.IsSureColsed = False}
+        Dim fm As New frmMuch With {.IsSureClosed = False}
         fm.Show()
         fm.txtMoneyFrom.Value = New Date(2026, 11, 1)
         fm.txtMoneyTo.Value = New Date(2026, 11, 30)
@@ -95,7 +95,7 @@ Public Class ServiceTests
         curUserID = "poor"
         fmMain = New frmMainC
         Dim id As String = SavedCase("头痛")
-        Dim fm As New frmSelInfo(id) With {.IsSureColsed = False}
+        Dim fm As New frmSelInfo(id) With {.IsSureClosed = False}
         fm.Show()
         fm.cmdSubmit.PerformClick()
         PumpUntil(Function() fm.cmdSubmit.Enabled)
@@ -110,7 +110,7 @@ Public Class ServiceTests
         UseStyle(AppNames.standard)
         StartService()
         curUserID = "demo"
-        Dim fm As New frmBrowBingl With {.IsSureColsed = False}
+        Dim fm As New frmBrowBingl With {.IsSureClosed = False}
         fm.Show()
         fm.txtBinglDate.Value = #2026-11-30#
         fm.datend.Value = #2026-12-01#
@@ -132,7 +132,7 @@ Public Class ServiceTests
         curUserID = "demo"
         fmMain = New frmMainC
         Dim id As String = SavedCase("头痛", "恶心")
-        Dim fm As New frmSelInfo(id) With {.IsSureColsed = False}
+        Dim fm As New frmSelInfo(id) With {.IsSureClosed = False}
         fm.Show()
         Dim diseases() As String = Nothing
         WhenDialog(Of frmDiagnosis)(Sub(d)
