@@ -28,7 +28,7 @@ Partial Class frmBrowBingl
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
-    Friend WithEvents Gatalog As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Catalog As System.Windows.Forms.ColumnHeader
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
@@ -60,7 +60,7 @@ Partial Class frmBrowBingl
         Me.BinglName = New System.Windows.Forms.ColumnHeader()
         Me.BinglSex = New System.Windows.Forms.ColumnHeader()
         Me.lvBingl = New System.Windows.Forms.ListView()
-        Me.Gatalog = New System.Windows.Forms.ColumnHeader()
+        Me.Catalog = New System.Windows.Forms.ColumnHeader()
         Me.ContextMenu1 = New System.Windows.Forms.ContextMenu()
         Me.MenuItem1 = New System.Windows.Forms.MenuItem()
         Me.MenuItem2 = New System.Windows.Forms.MenuItem()
@@ -118,7 +118,7 @@ Partial Class frmBrowBingl
         Me.lvBingl.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.lvBingl.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lvBingl.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Gatalog, Me.BinglDate, Me.BinglID, Me.BinglName, Me.BinglSex})
+        Me.lvBingl.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Catalog, Me.BinglDate, Me.BinglID, Me.BinglName, Me.BinglSex})
         Me.lvBingl.ContextMenu = Me.ContextMenu1
         Me.lvBingl.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.lvBingl.ForeColor = System.Drawing.SystemColors.ControlText
@@ -133,10 +133,10 @@ Partial Class frmBrowBingl
         Me.lvBingl.TabIndex = 0
         Me.lvBingl.View = System.Windows.Forms.View.Details
         '
-        'Gatalog
+        'Catalog
         '
-        Me.Gatalog.Text = ""
-        Me.Gatalog.Width = 30
+        Me.Catalog.Text = ""
+        Me.Catalog.Width = 30
         '
         'ContextMenu1
         '
