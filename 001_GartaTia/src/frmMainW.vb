@@ -324,11 +324,11 @@ L0:
         On Error GoTo L0
         Dim StrTitle As String
         If curUserID = "" Then
-            Dim JJ As New frmLogon
+            Dim logonfm As New frmLogon
             ' The logon dialog may be cancelled, so curUserID is tested again below before a
             ' report opens.
-            If Not JJ.Inifaild Then
-                JJ.ShowDialog()
+            If Not logonfm.Inifaild Then
+                logonfm.ShowDialog()
             End If
         End If
 
@@ -472,7 +472,7 @@ L0:
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         On Error GoTo L0
-        Dim url As String
+        Dim LatestVersion As String
         Dim X As New XmlDocument()
         CurVersion = System.Configuration.ConfigurationSettings.AppSettings.Get("Version")
         If CurVersion = "" Then
@@ -480,8 +480,8 @@ L0:
         End If
         X.XmlResolver = Nothing
         X.Load("http://www.docsvc-cn.example/download/LiveUpdate3/LiveUpdateInfo.xml")
-        url = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
-        If New Version(CurVersion).CompareTo(New Version(url)) < 0 Then
+        LatestVersion = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
+        If New Version(CurVersion).CompareTo(New Version(LatestVersion)) < 0 Then
             System.Diagnostics.Process.Start(Application.StartupPath + "//liveupdate3.exe")
         Else
             MessageBox.Show("目前已经是最新版本(V" & CurVersion & ")！", "LiveUpdate", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -525,7 +525,7 @@ L0:
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         On Error GoTo L0
-        Dim url As String
+        Dim LatestVersion As String
         Dim X As New XmlDocument()
         CurVersion = System.Configuration.ConfigurationSettings.AppSettings.Get("Version")
         If CurVersion = "" Then
@@ -533,10 +533,10 @@ L0:
         End If
         X.XmlResolver = Nothing
         X.Load("http://www.docsvc-cn.example/download/LiveUpdate3/LiveUpdateInfo.xml")
-        url = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
+        LatestVersion = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
         ' Same version comparison as at load. When the server is newer, Timer2 slides the notice
         ' panel away after the updater starts.
-        If New Version(CurVersion).CompareTo(New Version(url)) < 0 Then
+        If New Version(CurVersion).CompareTo(New Version(LatestVersion)) < 0 Then
             System.Diagnostics.Process.Start(Application.StartupPath + "//liveupdate3.exe")
             Timer2.Enabled = True
         Else
@@ -563,18 +563,18 @@ L0:
 
     Private Sub frmMainW_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo L0
-        Dim url As String
+        Dim LatestVersion As String
         Dim X As New XmlDocument()
         X.XmlResolver = Nothing
         X.Load("http://www.docsvc-cn.example/download/LiveUpdate3/LiveUpdateInfo.xml")
-        url = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
+        LatestVersion = X.SelectSingleNode("UpdateFileList").Attributes(0).Value
         CurVersion = System.Configuration.ConfigurationSettings.AppSettings.Get("Version")
         If CurVersion = "" Then
             CurVersion = "3.110901"
         End If
         ' The versions are compared part by part as numbers, so "3.9" sorts before "3.10".
-        If New Version(CurVersion).CompareTo(New Version(url)) < 0 Then
-            Label10.Text = "现在最新版本号为" & url & "，建议您尽快升级为最新版本！"
+        If New Version(CurVersion).CompareTo(New Version(LatestVersion)) < 0 Then
+            Label10.Text = "现在最新版本号为" & LatestVersion & "，建议您尽快升级为最新版本！"
         Else
             ' When already current, the notice panel is hidden and Timer2 stays off.
             Panel1.Visible = False
