@@ -137,17 +137,17 @@ Public Class frmBrowBingl
         ' open.
         If cn.State = ConnectionState.Open Then cn.Close()
         cn.Open()
-        Dim guMuCmd As New OleDbCommand(tmpCmdText, cn)
+        Dim searchCmd As New OleDbCommand(tmpCmdText, cn)
         ' OleDb binds "?" by position, so this single parameter fills the name placeholder
         ' whatever its name.
-        If Me.txtBinglName.Text <> "" Then guMuCmd.Parameters.AddWithValue("name", Me.txtBinglName.Text)
-        Dim guMuDa As New OleDbDataAdapter
-        Dim guMuDs As New DataSet
-        guMuDa.SelectCommand = guMuCmd
-        guMuDa.Fill(guMuDs)
+        If Me.txtBinglName.Text <> "" Then searchCmd.Parameters.AddWithValue("name", Me.txtBinglName.Text)
+        Dim searchDa As New OleDbDataAdapter
+        Dim searchDs As New DataSet
+        searchDa.SelectCommand = searchCmd
+        searchDa.Fill(searchDs)
         cn.Close()
         Me.dvBingl = Nothing
-        Me.dvBingl = guMuDs.Tables(0).DefaultView
+        Me.dvBingl = searchDs.Tables(0).DefaultView
         ' Each form style only shows its own catalog range: 0-2 for standard, 3-5 for
         ' westmedicine.
         Select Case ModGena.formstyle

@@ -67,17 +67,17 @@ Public Class frmDiagnosis
 
             cn.Close()
 
-            Dim manjie As DataOprate
+            Dim dop As DataOprate
 
-            manjie = New DataOprate(BinglId)
+            dop = New DataOprate(BinglId)
             ' UpdateLevel's result goes through SplitZs before mzs and nzs are read and saved.
-            nextzs = manjie.UpdateLevel()
-            manjie.SplitZs(nextzs)
+            nextzs = dop.UpdateLevel()
+            dop.SplitZs(nextzs)
 
-            mainzs = manjie.mzs
-            nextzs = manjie.nzs
+            mainzs = dop.mzs
+            nextzs = dop.nzs
 
-            manjie.Save(mainzs, nextzs)
+            dop.Save(mainzs, nextzs)
         End If
 
         Me.Close()

@@ -386,7 +386,7 @@ L0:
         Dim tmparr() As String
         Dim sqlstr As String = ""
         Dim selectstr As String
-        Dim sbfNachen As New StringBuilder
+        Dim sbWhere As New StringBuilder
         Dim likeValues As New List(Of String)
         selectstr = InputBox("请输入病名：", "检索疾病资料")
         If selectstr = "" Then Exit Sub
@@ -399,11 +399,11 @@ L0:
             ' Empty pieces from input such as "a,,b" are skipped. Only non-empty terms add a
             ' clause and a value, so both stay in step.
             If tmparr(i) <> "" Then
-                sbfNachen.Append("((xydetail.疾病名称) like ?) OR ")
+                sbWhere.Append("((xydetail.疾病名称) like ?) OR ")
                 likeValues.Add("%" & tmparr(i) & "%")
             End If
         Next i
-        sqlstr = sbfNachen.ToString
+        sqlstr = sbWhere.ToString
         If sqlstr <> "" Then
             ' Drops the trailing " OR " (4 characters) left by the last clause.
             sqlstr = Microsoft.VisualBasic.Left(sqlstr, Len(sqlstr) - 4)
