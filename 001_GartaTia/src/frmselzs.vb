@@ -29,7 +29,7 @@ Public Class frmselzs
 					part_id = Integer.Parse(drs(0).Item(0).ToString())
 				End If
 				' The handler ignores its sender and arguments, so any values will do.
-				txtResult_TextChanged(DBNull.Value, EventArgs.Empty)
+				txtSearchKey_TextChanged(DBNull.Value, EventArgs.Empty)
 			End If
 		End Set
 	End Property
@@ -42,7 +42,7 @@ Public Class frmselzs
 
     End Sub
 
-    Private Sub txtResult_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearchKey.TextChanged
+    Private Sub txtSearchKey_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearchKey.TextChanged
 
 
         If txtSearchKey.Text <> "" Then
@@ -96,7 +96,7 @@ Public Class frmselzs
 
     End Function
 
-    Private Sub txtResult_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSearchKey.KeyUp
+    Private Sub txtSearchKey_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSearchKey.KeyUp
 
         ' 40 is the Down arrow key, which moves focus into the result list.
         If e.KeyValue = 40 Then
@@ -468,7 +468,7 @@ L0:
     Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton1.Checked Then
             Me.part_id = -1
-            txtResult_TextChanged(DBNull.Value, EventArgs.Empty)
+            txtSearchKey_TextChanged(DBNull.Value, EventArgs.Empty)
         Else
             PartName = Me.RadioButton2.Text
         End If
