@@ -153,7 +153,7 @@ Module ModGena
         On Error Resume Next
 
         If Not File.Exists(Application.StartupPath & "\standard\price.xml") Then
-            If cn.State = 0 Then cn.Open()
+            If cn.State = ConnectionState.Closed Then cn.Open()
             Dim cmd As OleDbCommand = New OleDbCommand
             cmd.Connection = cn
             Dim sqlstr As String
@@ -224,7 +224,7 @@ Module ModGena
     End Function
 
     Public Function GetBinglSummary(ByVal bingl As String) As String
-        If cn.State = 1 Then cn.Close()
+        If cn.State = ConnectionState.Open Then cn.Close()
         cn.Open()
 
         Dim sqlstr As String = "SELECT CaseDetail.ZhengSu, CaseDetail.BingCheng_year, CaseDetail.BingCheng_months, CaseDetail.BingCheng_days, CaseDetail.Details1, " & _
@@ -286,7 +286,7 @@ Module ModGena
             ordid = ordid + 1
         End While
 
-        If cn.State = 1 Then cn.Close()
+        If cn.State = ConnectionState.Open Then cn.Close()
         cn.Open()
 
         If val = "" Then
@@ -304,7 +304,7 @@ Module ModGena
     End Function
 
     Public Function GetChufangById(ByVal val As String) As String
-        If cn.State = 1 Then cn.Close()
+        If cn.State = ConnectionState.Open Then cn.Close()
         cn.Open()
 
         Dim mycmd As OleDbCommand = New OleDbCommand

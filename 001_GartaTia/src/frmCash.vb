@@ -1,5 +1,3 @@
-Imports System.Text
-
 Public Class frmCash
 
     Public Sub New()
@@ -49,7 +47,7 @@ Public Class frmCash
             End If
             ' Line breaks become full-width commas, so each line of the prescription splits like a
             ' comma-separated list.
-            processstr = dar.GetString(0).Replace(Encoding.ASCII.GetChars(New Byte() {10})(0), "，")
+            processstr = dar.GetString(0).Replace(vbLf, "，")
             ' A missing dose count is taken as 7.
             If dar.IsDBNull(1) Then jiliang = 7 Else jiliang = dar.GetInt16(1)
         End While

@@ -269,8 +269,7 @@ L0:
     End Sub
 
     Private Sub PicWinMax_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicWinMax.Click
-        ' WindowState 2 is Maximized and 0 is Normal.
-        If Me.WindowState = 2 Then
+        If Me.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Normal
         Else
             ' Limiting the size to the primary screen's working area keeps the maximized
@@ -281,20 +280,20 @@ L0:
     End Sub
 
     Private Sub PicWinMax_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicWinMax.MouseEnter
-        If Me.WindowState = 2 Then
+        If Me.WindowState = FormWindowState.Maximized Then
             PicWinMax.Image = ImageList2.Images.Item(7)
         End If
-        If Me.WindowState = 0 Then
+        If Me.WindowState = FormWindowState.Normal Then
             PicWinMax.Image = ImageList2.Images.Item(3)
         End If
 
     End Sub
 
     Private Sub PicWinMax_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicWinMax.MouseLeave
-        If Me.WindowState = 2 Then
+        If Me.WindowState = FormWindowState.Maximized Then
             PicWinMax.Image = ImageList2.Images.Item(6)
         End If
-        If Me.WindowState = 0 Then
+        If Me.WindowState = FormWindowState.Normal Then
             PicWinMax.Image = ImageList2.Images.Item(2)
         End If
     End Sub

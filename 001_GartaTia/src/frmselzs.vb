@@ -98,8 +98,8 @@ Public Class frmselzs
 
     Private Sub txtSearchKey_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSearchKey.KeyUp
 
-        ' 40 is the Down arrow key, which moves focus into the result list.
-        If e.KeyValue = 40 Then
+        ' The Down arrow key moves focus into the result list.
+        If e.KeyValue = Keys.Down Then
             ListQuery.Focus()
         End If
     End Sub
