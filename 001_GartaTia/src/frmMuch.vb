@@ -33,7 +33,7 @@ Public Class frmMuch
         ' cancelled or failed, nothing is queried.
         If curUserID <> "" Then
             '供应商时的余额 
-            xmlret = cfsv.GetMyBalance(Cipher(CStr(curUserID), "lijfe"))
+            xmlret = cfsv.GetMyBalance(Cipher(curUserID, "lijfe"))
             If Strings.Left(xmlret, 5) <> "Error" Then
                 ' CInt rounds a fractional balance to a whole number.
                 Me.lableft.Text = CStr(CInt(xmlret))
@@ -45,7 +45,7 @@ Public Class frmMuch
             lvMoney.Items.Clear()
             ' The end date is sent as the day after the picked To date, so a To of the 5th is sent
             ' as the 6th and charges made on the To day can fall inside the range.
-            xnswitch = cfsv.GetMyBalanceDetail(Cipher(CStr(curUserID), "lijfe"), txtMoneyFrom.Value.ToString("yyyy-MM-dd"), (txtMoneyTo.Value.AddDays(1)).ToString("yyyy-MM-dd"))
+            xnswitch = cfsv.GetMyBalanceDetail(Cipher(curUserID, "lijfe"), txtMoneyFrom.Value.ToString("yyyy-MM-dd"), (txtMoneyTo.Value.AddDays(1)).ToString("yyyy-MM-dd"))
             xnl = xnswitch.SelectNodes("descendant::AccessRecord")
             For i = 0 To xnl.Count - 1
                 lvitem = lvMoney.Items.Add(Format(CDate(xnl.Item(i).SelectSingleNode("descendant::AccessDate").InnerText), "yyyy-MM-dd"))

@@ -28,7 +28,7 @@ Public Class frmTips
         Dim zhusu As String
         zhusu = cfsv.GetLowAccompany(zs)
         ' Empty segments are kept and become blank items.
-        Dim arr() As String = zhusu.Split(New Char() {CChar(";")})
+        Dim arr() As String = zhusu.Split(New Char() {";"c})
         Dim ar As String
         For Each ar In arr
             lvdoctors.Items.Add(ar)

@@ -42,7 +42,7 @@ errHandle:
         End Get
         Set(ByVal Value As String)
             Dim str() As String
-            str = Value.Split(CType(",", Char))
+            str = Value.Split(","c)
             Dim list As ListViewItem
             Dim i As Int16
             ' Only sets checks, never clears them, so earlier ticks remain; names not in the list
