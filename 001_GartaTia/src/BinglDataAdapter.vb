@@ -260,7 +260,6 @@ Public Class BinglDataAdapter
         patient = cfsv.GetPatientById(BinglId)
         Dim dt As New DataTable
         Dim dr As DataRow
-        Dim BingliId As String = ""
         Try
             binglAdp.Fill(dt)
             dr = dt.NewRow
@@ -309,8 +308,7 @@ Public Class BinglDataAdapter
             binglTrans.Rollback()
             Throw ex
         End Try
-        BingliId = Me.BinglId
-        Return BingliId
+        Return Me.BinglId
     End Function
     Public Function DelBingl() As Boolean
         Dim dt As New DataTable

@@ -81,8 +81,7 @@ Module ModGena
             If cfsv Is Nothing Then
                 cfsv = New ChufangService
                 cfsv.Timeout = 1800000
-                Dim myc As New CookieContainer
-                cfsv.CookieContainer = myc
+                cfsv.CookieContainer = New CookieContainer
             End If
 
             Select Case ainfo

@@ -45,8 +45,7 @@ Public Class clsSaveData
         rangeds.Tables("Price").Columns.RemoveAt(2)
         rangeds.Tables("Price").Columns.RemoveAt(0)
         Dim drs() As DataRow = rangeds.Tables("Price").Select("jg<>'0'"), ds As DataSet = New DataSet
-        Dim DataTable1 As DataTable = New DataTable
-        DataTable1 = rangeds.Tables("Price").Clone
+        Dim DataTable1 As DataTable = rangeds.Tables("Price").Clone
         Dim mdr As DataRow
         For Each mdr In drs
             DataTable1.ImportRow(mdr)
@@ -57,8 +56,7 @@ Public Class clsSaveData
             cfsv = New oblavik.ChufangService
             cfsv.Timeout = 3600000
             ' Only a service created here gets a cookie container.
-            Dim cj As New System.Net.CookieContainer
-            cfsv.CookieContainer = cj
+            cfsv.CookieContainer = New System.Net.CookieContainer
         End If
         Dim rtn As Boolean
         rtn = cfsv.SetRange(Cipher(curUserID, "lijfe"), ds)

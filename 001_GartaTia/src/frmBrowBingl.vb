@@ -146,7 +146,6 @@ Public Class frmBrowBingl
         searchDa.SelectCommand = searchCmd
         searchDa.Fill(searchDs)
         cn.Close()
-        Me.dvBingl = Nothing
         Me.dvBingl = searchDs.Tables(0).DefaultView
         ' Each form style only shows its own catalog range: 0-2 for standard, 3-5 for
         ' westmedicine.
@@ -305,8 +304,8 @@ Public Class frmBrowBingl
                     If catalog = BinglStatus.BinglUnfinished Or catalog = BinglStatus.wBinglUnfinished Then
                         newbingl = Me.lvBingl.SelectedItems(0).Tag.ToString
                     Else
-                        Dim binglx As Object = New BinglDataAdapter(Me.lvBingl.SelectedItems(0).Tag.ToString)
-                        newbingl = CStr(binglx.CopyBingl)
+                        Dim binglx As New BinglDataAdapter(Me.lvBingl.SelectedItems(0).Tag.ToString)
+                        newbingl = binglx.CopyBingl
                     End If
                     ModGena.fmMain.current_frmSelInfo.BinglId = newbingl
                     ModGena.fmMain.current_frmSelInfo.MdiParent = ModGena.fmMain
