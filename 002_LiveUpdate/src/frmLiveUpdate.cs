@@ -223,7 +223,6 @@ namespace LiveUpdate
 				//读取文件
 				web.DownloadData(httpFileName);
 				Stream fStream = web.OpenRead(httpFileName);
-				StreamReader sr = new StreamReader(fStream);
 				
 				byte[] byteBuffer = new byte[filelength];			
 				int length = byteBuffer.Length;
@@ -328,7 +327,7 @@ namespace LiveUpdate
 				button2.Enabled=true;
 				return;
 			}
-			NewVersion= (xf.SelectSingleNode("UpdateFileList").Attributes).Item(0).Value;
+			NewVersion= xf.SelectSingleNode("UpdateFileList").Attributes.Item(0).Value;
 			lab1.Text+="      升级到最新版本("+NewVersion+")";
 			this.Update();
 			lab3.Text="2. 开始升级数据文件";
