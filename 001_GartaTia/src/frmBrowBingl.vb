@@ -299,8 +299,8 @@ Public Class frmBrowBingl
                     ModGena.fmMain.current_frmSelInfo.Text = "报告-" + Me.lvBingl.SelectedItems(0).SubItems(3).Text
                     Dim catalog As Integer = Int32.Parse(Me.lvBingl.SelectedItems(0).SubItems(5).Text)
                     Dim newbingl As String
-                    ' An unsubmitted case is reopened as it is. Any other case is
-                    ' copied, and the copy is opened so the stored case stays unchanged.
+                    ' An unsubmitted case is reopened as it is. Any other case is copied, and the
+                    ' copy is opened so the stored case stays unchanged.
                     If catalog = BinglStatus.BinglUnfinished Or catalog = BinglStatus.wBinglUnfinished Then
                         newbingl = Me.lvBingl.SelectedItems(0).Tag.ToString
                     Else
