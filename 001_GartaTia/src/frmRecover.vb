@@ -34,7 +34,7 @@ Partial Public Class frmRecover
                 Case AppNames.standard
                     File.Copy(AppResPath & "\\price.xml", FolderBrowserDialog1.SelectedPath & "\\华康数据备份\\price.xml", True)
                 Case AppNames.westmedicine
-                    File.Copy(AppResPath & "\\wprice.xml", FolderBrowserDialog1.SelectedPath & "\\华康数据备份\\wprice.xml", True)
+                    File.Copy(AppResPath & "\\wPrice.xml", FolderBrowserDialog1.SelectedPath & "\\华康数据备份\\wPrice.xml", True)
             End Select
 
             File.Copy(Application.StartupPath & "\\bingl.db", FolderBrowserDialog1.SelectedPath & "\\华康数据备份\\bingl.db", True)
@@ -70,7 +70,7 @@ Partial Public Class frmRecover
                 Case AppNames.standard
                     If File.Exists(strBackupPath & "\\price.xml") Then File.Copy(strBackupPath & "\\price.xml", AppResPath & "\\price.xml", True)
                 Case AppNames.westmedicine
-                    If File.Exists(strBackupPath & "\\wprice.xml") Then File.Copy(strBackupPath & "\\wprice.xml", AppResPath & "\\wprice.xml", True)
+                    If File.Exists(strBackupPath & "\\wPrice.xml") Then File.Copy(strBackupPath & "\\wPrice.xml", AppResPath & "\\wPrice.xml", True)
             End Select
 
             File.Copy(strBackupPath & "\\bingl.db", Application.StartupPath & "\\bingl.db", True)

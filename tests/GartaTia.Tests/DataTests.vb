@@ -138,60 +138,65 @@ Public Class DataTests
     End Sub
 
     ''' <summary>
-    ''' Opens 备份 from the main window of ModGena.Main as the user does, clicks button there with work
-    ''' chosen in the folder dialog and the close confirmation accepted, then closes the main window.
-    ''' Returns the confirmation asked, once the backup window has closed; Nothing while it stays open.
+    ''' Opens 备份 from the main window of ModGena.Main in style as the user does, clicks button there
+    ''' with work chosen in the folder dialog and the close confirmation accepted, then closes the main
+    ''' window. Returns the confirmation asked, once the backup window has closed; Nothing while it stays open.
     ''' </summary>
-    Private Shared Function ClickInRecover(ByVal work As String, ByVal button As String) As String
+    Private Shared Function ClickInRecover(ByVal work As String, ByVal button As String, ByVal style As String) As String
         Dim asked As String = Nothing
-        RunMain(Of frmMainC)("standard", Sub(main)
-                                             AppResPath = Path.Combine(work, "standard")
-                                             Dim confirm As Timer = Nothing
-                                             WhenDialog(Of frmRecover)(Sub(r)
-                                                                           r.FolderBrowserDialog1.SelectedPath = work
-                                                                           AnswerOkThenCloseMessage()
-                                                                           confirm = WhenDialog(Of frmMsg)(Sub(m)
-                                                                                                           asked = m.labMsg.Text
-                                                                                                           m.BtnOk.PerformClick()
-                                                                                                       End Sub)
-                                                                           Raise(r.Controls(button), "OnClick")
-                                                                           If r.Visible Then
-                                                                               asked = Nothing
-                                                                               r.Dispose()
-                                                                           End If
-                                                                       End Sub)
-                                             Raise(main.PictureBox3, "OnClick")
-                                             confirm.Stop()
-                                             main.Dispose()
-                                         End Sub)
+        Dim open As Action(Of Form) = Sub(main)
+                                          AppResPath = Path.Combine(work, style)
+                                          Dim confirm As Timer = Nothing
+                                          WhenDialog(Of frmRecover)(Sub(r)
+                                                                        r.FolderBrowserDialog1.SelectedPath = work
+                                                                        AnswerOkThenCloseMessage()
+                                                                        confirm = WhenDialog(Of frmMsg)(Sub(m)
+                                                                                                        asked = m.labMsg.Text
+                                                                                                        m.BtnOk.PerformClick()
+                                                                                                    End Sub)
+                                                                        Raise(r.Controls(button), "OnClick")
+                                                                        If r.Visible Then
+                                                                            asked = Nothing
+                                                                            r.Dispose()
+                                                                        End If
+                                                                    End Sub)
+                                          Raise(main.Controls.Find("PictureBox3", True)(0), "OnClick")
+                                          confirm.Stop()
+                                          main.Dispose()
+                                      End Sub
+        If style = "westmedicine" Then RunMain(Of frmMainW)(style, open) Else RunMain(Of frmMainC)(style, open)
         Return asked
     End Function
 
-    <Fact>
-    Public Sub BackupAndRestoreTheCaseDatabase()
-        UseStyle(AppNames.standard)
+    ''' <summary>Each style backs up and restores its own price list, under the name its price settings use.</summary>
+    <Theory>
+    <InlineData("standard", "price.xml")>
+    <InlineData("westmedicine", "wPrice.xml")>
+    Public Sub BackupAndRestoreTheCaseDatabase(ByVal style As String, ByVal prices As String)
+        UseStyle(CType([Enum].Parse(GetType(AppNames), style), AppNames))
         Dim work As String = Path.Combine(Path.GetTempPath(), "GartaTia.Tests.backup." & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "standard"))
-        File.WriteAllText(Path.Combine(work, "standard", "price.xml"), "<price/>")
-        Dim live As String = Path.Combine(Application.StartupPath, "bingl.db")
-        Dim kept() As Byte = File.ReadAllBytes(live)
+        Directory.CreateDirectory(Path.Combine(work, style))
+        Dim live As String = Path.Combine(work, style, prices)
+        File.WriteAllText(live, "<price/>")
+        Dim db As String = Path.Combine(Application.StartupPath, "bingl.db")
+        Dim kept() As Byte = File.ReadAllBytes(db)
         Try
             Dim confirmation As String = "确认要关闭" & ChrW(&H201C) & "数据备份" & ChrW(&H201D) & "吗？"
-            Assert.Equal(confirmation, ClickInRecover(work, "Button1"))
+            Assert.Equal(confirmation, ClickInRecover(work, "Button1", style))
             Dim backup As String = Path.Combine(work, "华康数据备份")
             Assert.Equal(kept, File.ReadAllBytes(Path.Combine(backup, "bingl.db")))
-            Assert.Equal("<price/>", File.ReadAllText(Path.Combine(backup, "price.xml")))
+            Assert.Equal("<price/>", File.ReadAllText(Path.Combine(backup, prices)))
 
-            ' A backup holding a saved case comes back over the program's database.
+            ' A backup holding a saved case comes back over the program's database, and its prices over the edited list.
             Call New BinglDataAdapter().SaveBaseInfo(NewPatient())
             cn.Close()
             File.Copy(cn.DataSource, Path.Combine(backup, "bingl.db"), True)
-            File.Delete(Path.Combine(work, "standard", "price.xml"))
-            Assert.Equal(confirmation, ClickInRecover(work, "Button2"))
-            Assert.Equal(File.ReadAllBytes(cn.DataSource), File.ReadAllBytes(live))
-            Assert.True(File.Exists(Path.Combine(work, "standard", "price.xml")))
+            File.WriteAllText(live, "<edited/>")
+            Assert.Equal(confirmation, ClickInRecover(work, "Button2", style))
+            Assert.Equal(File.ReadAllBytes(cn.DataSource), File.ReadAllBytes(db))
+            Assert.Equal("<price/>", File.ReadAllText(live))
         Finally
-            File.WriteAllBytes(live, kept)
+            File.WriteAllBytes(db, kept)
             Directory.Delete(work, True)
         End Try
     End Sub
